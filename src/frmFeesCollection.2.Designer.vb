@@ -1,0 +1,67 @@
+Partial Class frmFeesCollection
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents chkSelectedContents As System.Windows.Forms.CheckedListBox
+    Friend WithEvents chkContents As System.Windows.Forms.CheckedListBox
+    Friend WithEvents btnUp As System.Windows.Forms.Button
+    Friend WithEvents btnAddContents As System.Windows.Forms.Button
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents btnDown As System.Windows.Forms.Button
+    Friend WithEvents btnRemoveContents As System.Windows.Forms.Button
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents lblOffPhNo As System.Windows.Forms.Label
+    Friend WithEvents txtFormat8 As System.Windows.Forms.TextBox
+    Friend WithEvents txtFormat7 As System.Windows.Forms.TextBox
+    Friend WithEvents txtFormat6 As System.Windows.Forms.TextBox
+    Friend WithEvents txtFormat5 As System.Windows.Forms.TextBox
+    Friend WithEvents txtFormat4 As System.Windows.Forms.TextBox
+    Friend WithEvents txtFormat3 As System.Windows.Forms.TextBox
+    Friend WithEvents txtFormat2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtFormat1 As System.Windows.Forms.TextBox
+    Friend WithEvents btnSaveSMSFormat As System.Windows.Forms.Button
+    Friend WithEvents btnBack As System.Windows.Forms.Button
+    Friend WithEvents btnDeleteSMSFormat As System.Windows.Forms.Button
+    Friend WithEvents btnSMS As System.Windows.Forms.Button
+    Friend WithEvents btnRefreshSMSFormat As System.Windows.Forms.Button
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents txtFeesCategory As System.Windows.Forms.TextBox
+    Friend WithEvents btnSmsTabRefresh As System.Windows.Forms.Button
+    Friend WithEvents txtSMSPreview As System.Windows.Forms.RichTextBox
+    Friend WithEvents grpFormatSettings As System.Windows.Forms.GroupBox
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents tblFormatSettings As System.Windows.Forms.ToolStripButton
+    Friend WithEvents rbtEmail As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtSMS As System.Windows.Forms.RadioButton
+    Friend WithEvents btnDelete As System.Windows.Forms.Button
+    Friend WithEvents grpPaymentMode As System.Windows.Forms.GroupBox
+    Friend WithEvents btnUPI As System.Windows.Forms.Button
+    Friend WithEvents rdbUPI As System.Windows.Forms.RadioButton
+    Friend WithEvents rdbBank As System.Windows.Forms.RadioButton
+    Friend WithEvents grpBank As System.Windows.Forms.GroupBox
+    Friend WithEvents btnBankOk As System.Windows.Forms.Button
+    Friend WithEvents btnBankClose As System.Windows.Forms.Button
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents ddlBankcollected As System.Windows.Forms.ComboBox
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents btnBank As System.Windows.Forms.Button
+    Friend WithEvents grpCheque As System.Windows.Forms.GroupBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents btnOk As System.Windows.Forms.Button
+    Friend WithEvents btnChequeClose As System.Windows.Forms.Button
+    Friend WithEvents dtpChequeDate As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents ddlBank As System.Windows.Forms.ComboBox
+
+End Class

@@ -1,0 +1,57 @@
+Partial Class frmMemberRegistration
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents btnEdit As System.Windows.Forms.Button
+    Friend WithEvents btnClose As System.Windows.Forms.Button
+    Friend WithEvents btnRefresh As System.Windows.Forms.Button
+    Friend WithEvents btnDelete As System.Windows.Forms.Button
+    Friend WithEvents btnSave As System.Windows.Forms.Button
+    Friend WithEvents pbContactImg As System.Windows.Forms.PictureBox
+    Friend WithEvents lnkAddPhoto As System.Windows.Forms.LinkLabel
+    Friend WithEvents lnkRemovePhoto As System.Windows.Forms.LinkLabel
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents chkMobPref As System.Windows.Forms.CheckBox
+    Friend WithEvents btnMobUp As System.Windows.Forms.Button
+    Friend WithEvents btnMobDown As System.Windows.Forms.Button
+    Friend WithEvents lstviewMobNos As System.Windows.Forms.ListView
+    Friend WithEvents btnaddMob As System.Windows.Forms.Button
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents txtCountryCode As System.Windows.Forms.TextBox
+    Friend WithEvents txtMobNo As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents chkEmailPref As System.Windows.Forms.CheckBox
+    Friend WithEvents lstViewEmail As System.Windows.Forms.ListView
+    Friend WithEvents btnEmailUp As System.Windows.Forms.Button
+    Friend WithEvents btnEmailDown As System.Windows.Forms.Button
+    Friend WithEvents btnAddEmail As System.Windows.Forms.Button
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents txtEmailId As System.Windows.Forms.TextBox
+    Friend WithEvents ddlInformation3 As System.Windows.Forms.ComboBox
+    Friend WithEvents lblInformation3 As System.Windows.Forms.Label
+    Friend WithEvents ddlInformation1 As System.Windows.Forms.ComboBox
+    Friend WithEvents ddlInformation2 As System.Windows.Forms.ComboBox
+    Friend WithEvents lblInformation1 As System.Windows.Forms.Label
+    Friend WithEvents lblInformation2 As System.Windows.Forms.Label
+    Friend WithEvents ddlResponsibility As System.Windows.Forms.ComboBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents dtpDOJ As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents ddlMemberType As System.Windows.Forms.ComboBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents lblInformation4 As System.Windows.Forms.Label
+    Friend WithEvents txtInformation4 As System.Windows.Forms.TextBox
+    Friend WithEvents dtpInfo7 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dtpInfo9 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dtpInfo8 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents lblInformation9 As System.Windows.Forms.Label
+    Friend WithEvents lblInformation8 As System.Windows.Forms.Label
+    Friend WithEvents lblInformation7 As System.Windows.Forms.Label
+    Friend WithEvents lblInformation6 As System.Windows.Forms.Label
+    Friend WithEvents txtInformation5 As System.Windows.Forms.TextBox
+    Friend WithEvents lblInformation5 As System.Windows.Forms.Label
+    Friend WithEvents txtInformation6 As System.Windows.Forms.TextBox
+    Friend WithEvents txtOfficePhoneNo As System.Windows.Forms.TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,56 @@
+Partial Class frmMemberShipReport
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents cboMemberType As System.Windows.Forms.ComboBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents ChkDOJ As System.Windows.Forms.CheckBox
+    Friend WithEvents dtpToDOJ As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dtpFromDOJ As System.Windows.Forms.DateTimePicker
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents dtpToDOB As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dtpFromDOB As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents ChkDOB As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents dtpToDOR As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dtpFromDOR As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents ChkDOR As System.Windows.Forms.CheckBox
+    Friend WithEvents cboArea As System.Windows.Forms.ComboBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents cboGender As System.Windows.Forms.ComboBox
+    Friend WithEvents lblBloodgroup As System.Windows.Forms.Label
+    Friend WithEvents cboBloodGroup As System.Windows.Forms.ComboBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents cboDistrict As System.Windows.Forms.ComboBox
+    Friend WithEvents cboCaste As System.Windows.Forms.ComboBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents cboReligion As System.Windows.Forms.ComboBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents ddlInformation3 As System.Windows.Forms.ComboBox
+    Friend WithEvents lblInformation3 As System.Windows.Forms.Label
+    Friend WithEvents ddlInformation1 As System.Windows.Forms.ComboBox
+    Friend WithEvents ddlInformation2 As System.Windows.Forms.ComboBox
+    Friend WithEvents lblInformation1 As System.Windows.Forms.Label
+    Friend WithEvents lblInformation2 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents cboMaritalstatus As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents rbtnOfficePh As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtnMobile As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtnResPh As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtnOfficeAddr As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtnPresentAddr As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtnPermanentAddr As System.Windows.Forms.RadioButton
+    Friend WithEvents chkResponsibilty As System.Windows.Forms.CheckBox
+    Friend WithEvents dgvMember As System.Windows.Forms.DataGridView
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+End Class
