@@ -425,7 +425,7 @@ Public Class frmBirthdayReport
                 chkSelectAll.Visible = True
             End If
         End If
-        filldata(dtMember, "OfficeAddress", "Mobile")
+        filldata(dtMember, "PresentAddress", "Mobile")
     End Sub
 
     ''' <summary>

@@ -249,6 +249,8 @@ Partial Public Class frmMemberRegistration
             htable.Add("FeesCategoryId", 1L)
             saveRecords("Member", htable, "", conMember, sqlTran)
         End If
+        ' Only a new member's number is remembered for the next proposal.
+        If editMode = False Then
         If serialPrefix <> Nothing Then
             setParams("MEMBERSHIP_PREFIX", serialPrefix, conMember, sqlTran)
         Else
@@ -264,6 +266,7 @@ Partial Public Class frmMemberRegistration
             setParams("MEMBERSHIP_SUFFIX", serialSuffix, conMember, sqlTran)
         Else
             setParams("MEMBERSHIP_SUFFIX", Nothing, conMember, sqlTran)
+        End If
         End If
     End Sub
     Private Sub saveMobile(ByVal sqlTran As SqlTransaction)

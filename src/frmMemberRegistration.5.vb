@@ -272,9 +272,9 @@ Partial Public Class frmMemberRegistration
                 txtNomineePhone.Text = dt.Rows(0)("NomineePhone").ToString
             End If
 
-            ' loadImage at the end uses this field, not currentId. When no member row is found,
-            ' the field keeps its earlier value.
-            memberId = gSelectReturnId
+            ' loadImage at the end uses this field. When no member row is found, the field keeps
+            ' its earlier value.
+            memberId = currentId
         End If
 
         ' Any PrefredMob other than 'Y', NULL included, is shown as "Not Preferd". The raw flag is

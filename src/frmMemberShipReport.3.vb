@@ -7,17 +7,6 @@ Partial Public Class frmMemberShipReport
     Inherits System.Windows.Forms.Form
     Implements IObserver
 
-    Public strResponsibility, _
-           strMobile, _
-           strResPh, _
-           strOfficePh, _
-           strPermanentAddr, _
-           strPresentAddr, _
-           strOfficeAddr, _
-           strInfo4, _
-           strInfo5, _
-           strInfo6 As String
-
     ''' <summary>
     ''' Resets every filter and the grid to its starting state. dsCustom must already hold at least
     ''' one table, or the row clear below throws.

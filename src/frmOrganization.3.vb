@@ -230,8 +230,9 @@ Partial Public Class frmOrganization
             saveRecords("Member", hstTable, "", conMember, sqlTran)
         End If
 
-        ' The prefix, serial and suffix used last are stored as parameters on every save, edits
-        ' included; a blank part is stored as Nothing.
+        ' The prefix, serial and suffix of a new member are stored as parameters (not on an
+        ' edit, so the next proposal follows the last new number); a blank part is stored as Nothing.
+        If editMode = False Then
         If serialPrefix <> Nothing Then
             setParams("MEMBERSHIP_PREFIX", serialPrefix, conMember, sqlTran)
 
@@ -254,6 +255,7 @@ Partial Public Class frmOrganization
         Else
             setParams("MEMBERSHIP_SUFFIX", Nothing, conMember, sqlTran)
 
+        End If
         End If
     End Sub
 

@@ -309,7 +309,7 @@ Partial Public Class frmOrganizationReport
             uDgdSetColumnWidthAuto(dgvMember, 0.5, 0, 0.5, 2, 1, 1, 1, 1, 2, 1, 0)
             dgvMember.Height = 234
         ElseIf gShowInfo4 And gShowInfo5 And Not gShowInfo6 Then
-            uDgdSetColumnWidthAuto(dgvMember, 0.5, 0, 0.5, 2, 1, 0, 0, 1, 2, 1, 0)
+            uDgdSetColumnWidthAuto(dgvMember, 0.5, 0, 0.5, 2, 1, 1, 1, 0, 2, 1, 0)
         ElseIf gShowInfo4 And Not gShowInfo5 And gShowInfo6 Then
             uDgdSetColumnWidthAuto(dgvMember, 0.5, 0, 0.5, 2, 1, 1, 0, 1, 2, 1, 0)
         ElseIf gShowInfo4 And Not gShowInfo5 And Not gShowInfo6 Then

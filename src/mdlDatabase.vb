@@ -410,7 +410,7 @@ Module mdlDatabase
     ''' <param name="conVal">The connection to be used, By default, it substitue it with conMember. Type is to be passed as SqlClient.SqlConnection</param>
     ''' <param name="tranOb">The transaction object to be used by deleting the records.It is not passed, it will be set to nothing by default</param>
     ''' <remarks></remarks>
-    Public Sub deleteRecords(ByVal tableName As String, ByVal WhereCodition As String, Optional ByVal conVal As Object = Nothing, Optional ByVal tranOb As Object = Nothing)
+    Public Function deleteRecords(ByVal tableName As String, ByVal WhereCodition As String, Optional ByVal conVal As Object = Nothing, Optional ByVal tranOb As Object = Nothing) As Integer
         Dim delQry As String
         Dim cmdMain As SqlClient.SqlCommand
 
@@ -424,8 +424,8 @@ Module mdlDatabase
 
         'Adding transaction to command if it is passed.
         If tranOb IsNot Nothing Then cmdMain.Transaction = tranOb
-        cmdMain.ExecuteNonQuery()
-    End Sub
+        Return cmdMain.ExecuteNonQuery()
+    End Function
 
     ''' <summary>
     ''' Used to find the strvalue in any table and return its id

@@ -15,7 +15,7 @@ Module mdlForm
         showCaption = aCaption
     End Function
 
-    Function changeMode(ByVal frmOb As Form, ByVal caption As String, ByVal toEdit As Boolean) As Boolean
+    Function changeMode(ByVal frmOb As Form, ByVal caption As String, Optional ByVal toEdit As Boolean = False) As Boolean
         If toEdit Then
             frmOb.Text = showCaption(caption, "E")
         Else

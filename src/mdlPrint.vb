@@ -62,7 +62,7 @@ Module mdlPrint
         If DTab.Rows.Count = 0 Then
             getDosPrintCode = "Type """ & strFileName & """ >  PRN"
         Else
-            getDosPrintCode = "Type """ & strFileName & """ > \\" & DTab(0)("PrinterConnectedComputerName") & "\" & DTab(0)("PrinterShareName")
+            getDosPrintCode = "Type """ & strFileName & """ > \\" & DTab.Rows(0)("PrinterConnectedComputerName") & "\" & DTab.Rows(0)("PrinterShareName")
         End If
         DTab.Dispose()
 
