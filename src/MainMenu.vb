@@ -67,7 +67,7 @@ Public Class MainMenu
         stripVersion.Text = ""
         stripUs.Text = "Sample Software Ltd. Sampletown. Phone : 555 0100 (30 lines), 555 0199 (8 lines)"
         With My.Application
-            stripVersion.Text = "Version: " & .Info.Version.Major & "." & .Info.Version.MajorRevision & "." & .Info.Version.Minor & "." & .Info.Version.MinorRevision
+            stripVersion.Text = "Version: " & .Info.Version.ToString()
         End With
     End Sub
 

@@ -604,8 +604,8 @@ Public Class frmChangeFeeCategory
             Me.Cursor = Cursors.Default
             If tranFlag = True Then
                 transob.Rollback()
-                errorTrap(ex.Message, "Item")
             End If
+            errorTrap(ex.Message, "Item")
             Me.Cursor = Cursors.Default
 
         End Try

@@ -280,6 +280,12 @@ Public Class frmEasySMS
 
     End Function
 
+    ''' <summary>SMS sending is open only where the SMS option is activated.</summary>
+    Private Function ActivationsmsCheck() As Boolean
+        If Not gIsSMSOPTION Then uMsgE("SMS option is not activated")
+        Return gIsSMSOPTION
+    End Function
+
     Private Function validMobile() As Boolean
         If includeCCode = "Y" Then
             If checkMobileCodeValid(txtMobileNo.Text) Then

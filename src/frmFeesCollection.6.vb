@@ -19,7 +19,7 @@ Partial Public Class frmFeesCollection
         End If
 
         CashMode.Add("CancelJoId", ContraJoId)
-        CashMode.Add("CancelUserId", memberId)
+        CashMode.Add("CancelUserId", gLoginUserId)
         CashMode.Add("CancelDateTime", strSQL(Now))
         CashMode.Add("CancelStatus", strSQL("Y"))
 
@@ -114,7 +114,7 @@ Partial Public Class frmFeesCollection
                     deleteCollectionDetails.Add("CollectedBankId", Val(dt2.Rows(0)("CollectedBankId")))
                 ElseIf dt2.Rows(0)("PaymentMode") = "U" Then
                     deleteCollectionDetails.Add("CollectedBankId", Val(dt2.Rows(0)("CollectedBankId")))
-                    deleteCollectionDetails.Add("UpiRemarks", Val(dt2.Rows(0)("UpiRemarks")))
+                    deleteCollectionDetails.Add("UpiRemarks", strSQL(dt2.Rows(0)("UpiRemarks").ToString))
                 End If
             End If
             ' A null remark is archived as an empty string.
@@ -196,7 +196,7 @@ Partial Public Class frmFeesCollection
         ' Clearing SerNo detaches the receipt from its received-cheque row. The cancelled cheque's
         ' details are kept in the C-prefixed columns. No journal is posted for this mode.
         ChequeMode.Add("SerNo", DBNull.Value)
-        ChequeMode.Add("CancelUserId", memberId)
+        ChequeMode.Add("CancelUserId", gLoginUserId)
         ChequeMode.Add("CancelDateTime", strSQL(Now))
         ChequeMode.Add("CancelStatus", strSQL("Y"))
         ChequeMode.Add("CChequeNo", strSQL(txtChequeNo.Text))
@@ -217,7 +217,8 @@ Partial Public Class frmFeesCollection
             ContraJoId = Journal(getServerDate, "Bill No.: " & strSQL(txtBillNo.Text) & ",Name: " & strSQL(txtName.Text), sqlTran)
         End If
 
-        BankMode.Add("CancelUserId", memberId)
+        BankMode.Add("CancelJoId", ContraJoId)
+        BankMode.Add("CancelUserId", gLoginUserId)
         BankMode.Add("CancelDateTime", strSQL(Now))
         BankMode.Add("CancelStatus", strSQL("Y"))
         BankMode.Add("CBankId", ddlBankcollected.SelectedValue)
@@ -264,7 +265,8 @@ Partial Public Class frmFeesCollection
         Else
             ContraJoId = Journal(getServerDate, "Bill No.: " & strSQL(txtBillNo.Text) & ",Name: " & strSQL(txtName.Text), sqlTran)
         End If
-        UPIMode.Add("CancelUserId", memberId)
+        UPIMode.Add("CancelJoId", ContraJoId)
+        UPIMode.Add("CancelUserId", gLoginUserId)
         UPIMode.Add("CancelDateTime", strSQL(Now))
         UPIMode.Add("CancelStatus", strSQL("Y"))
         UPIMode.Add("CBankId", ddlUpiBank.SelectedValue)
@@ -307,7 +309,7 @@ Partial Public Class frmFeesCollection
     Private Sub deleteChequeMode(ByVal sqlTran As SqlTransaction)
         Dim ChequeMode As Hashtable = New Hashtable
         ChequeMode.Add("SerNo", DBNull.Value)
-        ChequeMode.Add("CancelUserId", memberId)
+        ChequeMode.Add("CancelUserId", gLoginUserId)
         ChequeMode.Add("CancelDateTime", strSQL(Now))
         ChequeMode.Add("CancelStatus", strSQL("Y"))
         ChequeMode.Add("CChequeNo", strSQL(txtChequeNo.Text))

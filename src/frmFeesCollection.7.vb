@@ -343,7 +343,7 @@ Partial Public Class frmFeesCollection
         End If
         Dim a As Integer = 0
         lblSMSCount.Text = 0
-        If (b < 0) Then
+        If (intOneSmsLen > 0) Then
             b = txtSMSPreview.TextLength / (intOneSmsLen)
             a = b
             If b > a Then

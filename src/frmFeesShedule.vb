@@ -724,8 +724,8 @@ Public Class frmFeesShedule
                 isTran = True
 
                 save(sqlTran)
-                uMsgE("Fees Schedule saved")
                 sqlTran.Commit()
+                uMsgI("Fees Schedule saved")
                 ' The grid is reloaded from the database so that ticks and amounts show what was
                 ' committed.
                 fillGrid()

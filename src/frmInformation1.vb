@@ -132,7 +132,7 @@ Public Class FrmInformation1
 
                 Me.Cursor = Cursors.Default
 
-                frmMasterView.gMaster = 2
+                frmMasterView.g = 2
                 frmMasterView.FillGrid("", "1=1", "1", Information1Id)
                 ' After a save the form returns to add mode, ready for another entry.
                 refreshform()

@@ -103,7 +103,7 @@ Public Class frmInformation2
 
             ' The grid is filled before refreshform runs, because refreshform sets Information2Id
             ' back to -1.
-            frmMasterView.g = enm_master.Information2
+            frmMasterView.g = eMasterForm.mnuInformation2
 
             'refresh listview and reset form
             frmMasterView.FillGrid("", "1=1", "1", Information2Id)

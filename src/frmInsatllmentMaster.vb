@@ -208,6 +208,8 @@ Public Class frmInsatllmentMaster
 
             If dgvInstallment.CurrentRow.Cells(cxColMonthId).Value <> Nothing Then
                 ddlColMonth.SelectedValue = dgvInstallment.CurrentRow.Cells(cxColMonthId).Value
+            Else
+                ddlColMonth.SelectedIndex = -1
             End If
 
             txtSlNo.Text = dgvInstallment.CurrentRow.Cells(cxSlOrder).Value

@@ -188,8 +188,8 @@ Public Class frmMasterGrpSubgrp
             uMsgE("'" & gMasterFieldName & "' is Reserved,Deletion Not Possible For Predefined " & MasterName)
             dgvMaster.Focus()
             Return False
-        ElseIf gridSelRowsCnt > 1 And Not cntReserved Then
-            If uMsgBoxDelete(MasterName, " the selected " & rowCnt & " " & MasterName & "s") Then
+        ElseIf gridSelRowsCnt > 1 And (Not cntReserved Or gIsProgrammer) Then
+            If uMsgBoxDelete(MasterName, " the selected " & gridSelRowsCnt & " " & MasterName & "s") Then
                 Return True
             Else
                 Return False
@@ -204,7 +204,7 @@ Public Class frmMasterGrpSubgrp
             Else
                 Return False
             End If
-        ElseIf gridSelRowsCnt = 1 And Not cntReserved Then
+        ElseIf gridSelRowsCnt = 1 And (Not cntReserved Or gIsProgrammer) Then
             If uMsgBoxDelete(MasterName, " the  " & MasterName & " '" & gMasterFieldName & "'") Then
                 Return True
             Else
@@ -242,6 +242,7 @@ Public Class frmMasterGrpSubgrp
             MasterFormShowDialog(MasterFormName)
         Else
             GridClearCheckAll()
+            gMasterFieldId = -1
         End If
     End Sub
     Private Function isDeletable() As Boolean
@@ -317,6 +318,7 @@ Public Class frmMasterGrpSubgrp
             Else
                 refreshForm()
                 GridClearCheckAll()
+                gMasterFieldId = -1
             End If
             updateData()
         Catch ex As Exception
@@ -376,6 +378,8 @@ Public Class frmMasterGrpSubgrp
             ' loadEdit would count the old state.
             dgvMaster.CommitEdit(DataGridViewDataErrorContexts.Commit)
             loadEdit()
+            ' A tick alone opens nothing, so frmCaste (also opened by F12) stays in add mode.
+            gMasterFieldId = -1
             checkstate = True
             ' checkstate is raised before chkSelectAll is changed in code. Unticking it here must
             ' not clear every row; only a user untick should do that.
@@ -459,6 +463,11 @@ Public Class frmMasterGrpSubgrp
 
         End Try
 
+    End Sub
+
+    Private Sub frmMasterGrpSubgrp_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+        ' Back on this list, the current master is the one it shows (other lists may change it).
+        If MasterTableName <> "" Then gMasterForm = eMasterForm.mnuCaste
     End Sub
 
     Private Sub dgvMaster_Enter(sender As Object, e As EventArgs) Handles dgvMaster.Enter

@@ -12,6 +12,7 @@ Public Class frmMasterView
     Dim MasterFieldName As String
 
     Public g As Integer 'master change
+    Dim viewKind As Integer 'the gMasterForm value this list shows
 
 
     Dim rowCnt As Long
@@ -65,7 +66,10 @@ Public Class frmMasterView
 
     Sub FillGrid(Optional ByVal strTableName As String = "", Optional ByVal strWhere As String = "1=1", Optional ByVal strOrder As String = "1", Optional ByVal masterId As Long = -1)
         'MASTER VIEW
+        ' A detail form's save (g set) refreshes this list only while it is open on that master.
+        If g <> 0 And (Not Visible Or gMasterForm <> viewKind) Then g = 0 : Exit Sub
         Mastercase()
+        viewKind = gMasterForm
 
         If strTableName = "" Then
             strTableName = MasterTableName
@@ -359,10 +363,10 @@ Public Class frmMasterView
             uMsgE("Cannot Delete '" & gMasterFieldName & "' as this type is reserved")
             dgvMaster.Focus()
             Return False
-        ElseIf gridSelRowsCnt > 1 And Not cntReserved Then
+        ElseIf gridSelRowsCnt > 1 And (Not cntReserved Or gIsProgrammer) Then
             ' Plural is built by hand. For example, "Category" becomes "Categories" and "Area"
             ' becomes "Areas".
-            If uMsgBoxDelete(MasterName, " the selected " & rowCnt & " " & If(MasterName.EndsWith("y"), MasterName.Remove(MasterName.Length - 1) & "ies", MasterName & "s")) Then
+            If uMsgBoxDelete(MasterName, " the selected " & gridSelRowsCnt & " " & If(MasterName.EndsWith("y"), MasterName.Remove(MasterName.Length - 1) & "ies", MasterName & "s")) Then
                 Return True
             Else
                 Return False
@@ -381,7 +385,7 @@ Public Class frmMasterView
             Else
                 Return False
             End If
-        ElseIf gridSelRowsCnt = 1 And Not cntReserved Then
+        ElseIf gridSelRowsCnt = 1 And (Not cntReserved Or gIsProgrammer) Then
             If uMsgBoxDelete(MasterName, " the  " & MasterName & " '" & gMasterFieldName & "'") Then
                 Return True
             Else
@@ -463,6 +467,7 @@ Public Class frmMasterView
             MasterFormShowDialog(MasterFormName)
         Else
             GridClearCheckAll()
+            gMasterFieldId = -1
         End If
 
     End Sub
@@ -546,6 +551,7 @@ Public Class frmMasterView
                 refreshForm()
                 GridClearCheckAll()
                 FillGrid()
+                gMasterFieldId = -1
             End If
             ' Other screens are notified even when deletion was refused or cancelled.
             updateData()
@@ -634,6 +640,8 @@ Public Class frmMasterView
             ' before the click.
             dgvMaster.CommitEdit(DataGridViewDataErrorContexts.Commit)
             loadEdit()
+            ' A tick alone opens nothing, so the detail forms (also opened by F12) stay in add mode.
+            gMasterFieldId = -1
 
             If gridSelRowsCnt <> dgvMaster.Rows.Count Then
                 ' checkstate tells chkSelectAll_CheckedChanged that this change comes from code.
@@ -686,6 +694,11 @@ Public Class frmMasterView
         Catch ex As Exception
             errorTrap(ex.Message, "Item")
         End Try
+    End Sub
+
+    Private Sub frmMasterView_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+        ' Back on this list, the current master is the one it shows (F12 elsewhere may change it).
+        If viewKind <> 0 Then gMasterForm = viewKind
     End Sub
 
     Private Sub dgvMaster_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgvMaster.Enter

@@ -247,7 +247,7 @@ Partial Public Class frmMiscFeesCollection
                 txtMemberName.ReadOnly = True
                 txtMemNo.ReadOnly = True
             End If
-            joId = dt.Rows(0)("JoId")
+            If Not IsDBNull(dt.Rows(0)("JoId")) Then joId = dt.Rows(0)("JoId")
 
             If Not IsDBNull(dt.Rows(0)("SerNo")) Then
                 serNo = dt.Rows(0)("SerNo")
@@ -293,6 +293,7 @@ Partial Public Class frmMiscFeesCollection
             txtRemarks.Text = dt.Rows(0)("Remarks")
             ' Only a CancelStatus of "Y" shows the cancelled label.
             lblCancel.Visible = IIf(dt.Rows(0)("CancelStatus") = "Y", True, False)
+            cancelMode = lblCancel.Visible
             btnPopMember.Enabled = False
         End If
         dt = ds.Tables(1)

@@ -347,7 +347,7 @@ AbortImport:
     ''' failing step, before another statement can change Err. Clearing Err afterwards stops the
     ''' next "If Err.Number &lt;&gt; 0" check from reporting the same error a second time.
     ''' </summary>
-    Private Sub setErrorOut(ByVal errorNumber As Long)
+    Private Sub setErrorOut(ByVal errorNumber As Object)
         RtbMessage.Text = RtbMessage.Text & vbCrLf & Err.Description : Err.Clear()
     End Sub
     ''' <summary>
@@ -702,14 +702,13 @@ AbortDeleteRelation:
                     con.Open()
                 End If
 
-                ' Unlike the other steps, these two inserts have no existence check, so every run
-                ' sends them again. Any error they raise is appended to RtbMessage.
-                sqlText = "INSERT INTO SalutationMaster(SalutationId,Salutation) Values( " & _
+                ' Each insert is sent only when its row is missing, so a second run adds nothing.
+                sqlText = "IF NOT EXISTS (SELECT 1 FROM SalutationMaster WHERE SalutationId=4) INSERT INTO SalutationMaster(SalutationId,Salutation) Values( " & _
                          strCSV(4, strSQL("NA")) & ")"
                 Call ExecuteSqlQuery(sqlText, con)
                 If Err.Number <> 0 Then Call setErrorOut(Err.Description)
 
-                sqlText = "INSERT INTO SalutationMaster(SalutationId,Salutation) Values( " & _
+                sqlText = "IF NOT EXISTS (SELECT 1 FROM SalutationMaster WHERE SalutationId=5) INSERT INTO SalutationMaster(SalutationId,Salutation) Values( " & _
                          strCSV(5, strSQL("M/S")) & ")"
                 Call ExecuteSqlQuery(sqlText, con)
                 If Err.Number <> 0 Then Call setErrorOut(Err.Description)

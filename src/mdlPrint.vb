@@ -71,7 +71,7 @@ Module mdlPrint
     ''' These helpers produce columns fieldWidth + TrailerSpace wide. For example, ra(x, 8) yields 9
     ''' characters, with the trailing space acting as the column gap.
     ''' </summary>
-    Public Function la(ByVal text As VariantType, ByVal fieldWidth As Long, Optional ByVal TrailerSpace As Long = 1) As String
+    Public Function la(ByVal text As String, ByVal fieldWidth As Long, Optional ByVal TrailerSpace As Long = 1) As String
         la = PADRR(text, fieldWidth, " ") & Space(TrailerSpace)
     End Function
     Public Function ra(ByVal text As VariantType, ByVal fieldWidth As Long, Optional ByVal TrailerSpace As Long = 1) As String

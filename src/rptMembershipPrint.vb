@@ -217,8 +217,8 @@ Public Class rptMembershipPrint
                 Me.rvMembershipReport.LocalReport.SetParameters(New Microsoft.Reporting.WinForms.ReportParameter() {objParameterCompany, objParameterAddress, objParameterPhone, objParameterResponsibility, objParameterPermanentAddr,
                                                                                                                     objParameterPresentAddr, objParameterofficeAddr, objParameterMobile, objParameterstrResph, objParameterstrOfficePh, objParameterstrInfo4, objParameterstrInfo5, objParameterstrInfo6,
                                                                                                                     objParameterstrInfo4Cap, objParameterstrInfo5Cap, objParameterstrInfo6Cap, objParameterDjbr, objParameterDOJ, objParameterDOB, objParameterDOR,
-                                                                                                                    objParameterPresentLeft, optParameterstrGender, objParameterstrMemtype, optParameterstrBld, objParameterstrArea, optParameterstrdstrct, optParameterstrRel, optParameterstrCaste,
-                                                                                                                    objParameterstrMStatus, objParameterstrInfo1, objParameterstrInfo2, objParameterstrInfo3, optParameterstrMarStatus, objParameterReserved1, objParameterReserved2})
+                                                                                                                    objParameterPresentLeft, objParameterstrArea,
+                                                                                                                    objParameterstrMStatus})
                 Me.rvMembershipReport.RefreshReport()
             Else
                 uMsgE("No Data for Specified Condition")

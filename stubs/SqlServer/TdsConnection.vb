@@ -22,15 +22,23 @@ Public Class TdsConnection
                 If (status And &H18) <> 0 Then
                     session.ResetConnection() : txId = 0 : EnvChange(18, New Byte() {}, New Byte() {})
                 End If
-                Select Case type
-                    Case 1 ' SQL batch
-                        r.SkipHeaders()
-                        Dim sql = r.Str(r.Remaining \ 2)
-                        Results(Function() session.ExecuteBatch(sql, New List(Of SqlParam)), sql, False)
-                    Case 3 : Rpc(r)
-                    Case 14 : TransactionRequest(r)
-                    Case 6 : Done(&HFD, &H20, 0, 0) ' attention: the request it cancels has already been answered
-                End Select
+                Try
+                    Select Case type
+                        Case 1 ' SQL batch
+                            r.SkipHeaders()
+                            Dim sql = r.Str(r.Remaining \ 2)
+                            Results(session.ExecuteBatch(sql, New List(Of SqlParam)), sql, False)
+                        Case 3 : Rpc(r)
+                        Case 14 : TransactionRequest(r)
+                        Case 6 : Done(&HFD, &H20, 0, 0) ' attention: the request it cancels has already been answered
+                    End Select
+                Catch ex As Exception
+                    Console.Error.WriteLine(ex)
+                    outBuf.SetLength(0)
+                    ErrorToken(50000, 16, 1, ex.Message)
+                    TransactionChange("")
+                    Done(&HFD, 2, 0, 0)
+                End Try
                 Send()
             Loop
         Catch ex As IOException
@@ -85,38 +93,26 @@ Public Class TdsConnection
         If name = "#10" OrElse name.Equals("sp_executesql", StringComparison.OrdinalIgnoreCase) Then
             Dim sql = CStr(ps(0).Value)
             ps.RemoveRange(0, Math.Min(2, ps.Count)) ' the statement and the parameter declarations
-            Results(Function() session.ExecuteBatch(sql, ps), sql, True)
+            Results(session.ExecuteBatch(sql, ps), sql, True)
         Else
-            Results(Function() session.ExecuteProcedure(name, ps), name, True)
+            Results(session.ExecuteProcedure(name, ps), name, True)
         End If
     End Sub
 
     Private Sub TransactionRequest(r As TdsReader)
         r.SkipHeaders()
         Dim req = r.U16()
-        Try
-            Select Case req
-                Case 5 : session.BeginTransaction()
-                Case 7 : session.CommitTransaction()
-                Case 8 : session.RollbackTransaction()
-            End Select
-            TransactionChange(If(req = 7, "commit", ""))
-            Done(&HFD, 0, 0, 0)
-        Catch ex As Exception
-            ErrorToken(3902, 16, 1, ex.Message)
-            TransactionChange("")
-            Done(&HFD, 2, 0, 0)
-        End Try
+        Select Case req
+            Case 5 : session.BeginTransaction()
+            Case 7 : session.CommitTransaction()
+            Case 8 : session.RollbackTransaction()
+        End Select
+        TransactionChange(If(req = 7, "commit", ""))
+        Done(&HFD, 0, 0, 0)
     End Sub
 
     ' Writes the outcomes of a batch (DONE each) or of an RPC (DONEINPROC each, RETURNSTATUS, DONEPROC).
-    Private Sub Results(run As Func(Of List(Of BatchResult)), text As String, isRpc As Boolean)
-        Dim res As List(Of BatchResult)
-        Try
-            res = run()
-        Catch ex As Exception
-            res = New List(Of BatchResult) From {New BatchResult With {.ErrorNumber = 50000, .ErrorMessage = ex.Message}}
-        End Try
+    Private Sub Results(res As List(Of BatchResult), text As String, isRpc As Boolean)
         TransactionChange(text)
         Dim status As Integer = 0
         For i = 0 To res.Count - 1

@@ -88,6 +88,7 @@ Public Module TdsTypes
             Return
         End If
         If isNull Then w.Write(CByte(0)) : Return
+        If TypeOf v Is DateOnly Then v = CType(v, DateOnly).ToDateTime(TimeOnly.MinValue)
         w.Write(CByte(t.Size))
         Select Case t.T
             Case &H26
@@ -160,7 +161,12 @@ Public Module TdsTypes
         Select Case t
             Case &H26
                 p.TypeName = {"", "tinyint", "smallint", "", "int", "", "", "", "bigint"}(size)
-                If data IsNot Nothing Then p.Value = If(size = 1, data(0), If(size = 2, BitConverter.ToInt16(data), If(size = 4, BitConverter.ToInt32(data), BitConverter.ToInt64(data))))
+                If data Is Nothing Then
+                ElseIf size = 1 Then : p.Value = data(0)
+                ElseIf size = 2 Then : p.Value = BitConverter.ToInt16(data)
+                ElseIf size = 4 Then : p.Value = BitConverter.ToInt32(data)
+                Else : p.Value = BitConverter.ToInt64(data)
+                End If
             Case &H68
                 p.TypeName = "bit"
                 If data IsNot Nothing Then p.Value = data(0) <> 0
@@ -203,7 +209,8 @@ End Module
 
 ' Reads the little-endian fields of a request message.
 Public Class TdsReader
-    Private ReadOnly data As Byte(), pos As Integer
+    Private ReadOnly data As Byte()
+    Private pos As Integer
 
     Public Sub New(message As Byte())
         data = message

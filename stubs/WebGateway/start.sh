@@ -9,8 +9,11 @@ run="$(cd "$here/../.." && pwd)/.run"
 port="${WEBGATEWAY_PORT:-8089}"
 dll="$run/webgateway/WebGateway.dll"
 mkdir -p "$run"
+if [ -f "$run/webgateway.pid" ] && kill -0 "$(cat "$run/webgateway.pid")" 2>/dev/null; then
+  echo "WebGateway already running on 127.0.0.1:$port (pid $(cat "$run/webgateway.pid"))"; exit 0
+fi
 if (exec 3<>/dev/tcp/127.0.0.1/"$port") 2>/dev/null; then
-  echo "WebGateway already running on 127.0.0.1:$port"; exit 0
+  echo "Port $port is taken by another process; set WEBGATEWAY_PORT" >&2; exit 1
 fi
 if [ ! -f "$dll" ] || [ -n "$(find "$here" -maxdepth 1 \( -name '*.vb' -o -name '*.vbproj' \) -newer "$dll")" ]; then
   dotnet build "$here/WebGateway.vbproj" -c Release -o "$run/webgateway" >"$run/webgateway-build.log" 2>&1 \
