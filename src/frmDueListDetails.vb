@@ -705,7 +705,7 @@ Public Class frmDueListDetails
 
         Dim grandTotal = 0.0
         For a As Integer = 0 To dt.Rows.Count - 1
-            If IsDBNull(dt(a).Item("TotalFeesAmt")) = False Then
+            If IsDBNull(dt.Rows(a).Item("TotalFeesAmt")) = False Then
                 grandTotal = Val(CStr(dt.Rows(a).Item("TotalFeesAmt"))) + Val(grandTotal)
                 strTotal = Val(grandTotal).ToString("#.00")
             End If

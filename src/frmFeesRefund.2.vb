@@ -111,7 +111,8 @@ Partial Public Class frmFeesRefund
             Next
             deleteRecords("FeesRefundDet", "RefundId=" & RefundId, conMember, sqlTran)
             deleteRecords("FeesRefund", "RefundId=" & RefundId, conMember, sqlTran)
-            If rdbCheque.Checked = False Then MdlAccount.DeleteJournal(joId, sqlTran)
+            If rdbCheque.Checked Then deleteRecords("ChequeIssueRegisterDetails", "IssueChequeId=" & IssueChequeId, conMember, sqlTran) : deleteRecords("ChequeIssueRegister", "IssueChequeId=" & IssueChequeId, conMember, sqlTran)
+            MdlAccount.DeleteJournal(joId, sqlTran)
 
         End If
         ' Saving an edit deletes the old header and allocates a fresh RefundId, so an edited
@@ -135,11 +136,11 @@ Partial Public Class frmFeesRefund
         ht.Add("Remarks", IIf(Trim(String.IsNullOrWhiteSpace(txtRemarks.Text)), System.DBNull.Value, strSQL(txtRemarks.Text)))
 
         ht.Add("CancelStatus", strSQL("N"))
-        ht.Add("CreateUserId", memberId)
+        ht.Add("CreateUserId", gLoginUserId)
         ht.Add("CreateDateTime", strSQL(Now))
         saveRecords("FeesRefund", ht, "", conMember, sqlTran)
         If editMode = True Then
-            ht.Add("UpdateUserId", memberId)
+            ht.Add("UpdateUserId", gLoginUserId)
             ht.Add("UpdateDateTime", strSQL(Now))
             saveRecords("FeesRefund", ht, "RefundId=" & RefundId, conMember, sqlTran)
         End If
@@ -365,6 +366,7 @@ Partial Public Class frmFeesRefund
             joId = Journal(dtpDate.Value, "Refund to Member " & txtName.Text & " (Refund No: " & txtRefundNo.Text & ")", sqlTran)
             saveIssuedCheque(sqlTran, joId)
             ht.Add("IssueChequeId", IssueChequeId)
+            ht.Add("JoId", joId)
 
             Return ht
         ElseIf rdbBank.Checked = True Then

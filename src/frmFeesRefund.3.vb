@@ -55,8 +55,8 @@ Partial Public Class frmFeesRefund
             rdbBank.Checked = IIf(dtEditFees.Rows(0)("PaymentMode") = "B", True, False)
             rdbUPI.Checked = IIf(dtEditFees.Rows(0)("PaymentMode") = "U", True, False)
 
-            ' joId is read for cash, bank and UPI only. A cheque refund leaves it at its previous
-            ' value.
+            ' joId is read for every mode; a cheque refund's journal is kept in JoId too.
+            If Not IsDBNull(dtEditFees.Rows(0)("JoId")) Then joId = dtEditFees.Rows(0)("JoId")
             If rdbCash.Checked = True Then
                 joId = dtEditFees.Rows(0)("JoId")
                 grpCheque.Visible = False
@@ -323,7 +323,7 @@ Partial Public Class frmFeesRefund
             memberRefund.Add("IssueBankId", ddlBank.SelectedValue)
         End If
         memberRefund.Add("CancelJoId", jono)
-        memberRefund.Add("CancelUserId", memberId)
+        memberRefund.Add("CancelUserId", gLoginUserId)
         memberRefund.Add("CancelDateTime", mdlGeneral.strSQL(Now))
         memberRefund.Add("CancelStatus", mdlGeneral.strSQL("Y"))
         mdlDatabase.saveRecords("FeesRefund", memberRefund, "RefundId=" & RefundId, conMember, sqlTran)

@@ -191,7 +191,7 @@ Public Class rptCollectionReport : Implements IObserver
         lstCustom.GridLines = True
         lstCustom.MultiSelect = False
         lstCustom.FullRowSelect = True
-        lstCustom.View = View.Details
+        lstCustom.View = System.Windows.Forms.View.Details
         lstCustom.HeaderStyle = ColumnHeaderStyle.None
     End Sub
 
