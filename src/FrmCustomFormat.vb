@@ -682,7 +682,7 @@ Public Class FrmCustomFormat
 
         txtCommonFormat.Text = leftPart & " " & strContent & " " & rightPart
 
-        txtCommonFormat.SelectionStart = textLen + contentlen + 3
+        txtCommonFormat.SelectionStart = selPos + contentlen + 2
 
     End Sub
 

@@ -184,6 +184,7 @@ Public Class frmBackup
         Dim currentComputerName As String
         Dim serverComputerName As String
         Dim backupDriveName As String
+        serverPath = ""
 
         ' NULs are stripped and the name upper-cased so it compares with the saved name, which is
         ' also upper-cased.

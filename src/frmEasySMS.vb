@@ -122,9 +122,10 @@ Public Class frmEasySMS
         Dim arrAB As Array
         arrAB = Split(txtMobileNo.Text, ",")
 
-        ' A trailing comma leaves an empty last entry from Split, and the label counts elsewhere
-        ' subtract it.
+        ' A trailing comma leaves an empty last entry from Split; like the label counts, the loop
+        ' skips it.
         For k As Integer = 0 To arrAB.Length - 1
+            If arrAB(k) = "" Then Continue For
             smsCount()
             If sendSMS Then
                 msgcount()
@@ -210,13 +211,11 @@ Public Class frmEasySMS
     Private Function OpenLogFile() As System.IO.StreamWriter
 
         Dim w As System.IO.StreamWriter
-        ' CodeBase is a file URI, so GetDirectoryName returns a path that begins with "file:\".
-        ' The split below keeps only the part after that prefix.
-        Dim path As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().CodeBase)
+        ' The program's folder, as the other SMS screens use (CodeBase is a file URI whose prefix
+        ' differs between platforms).
+        Dim path As String = Application.StartupPath
 
         path = path & "\LogSMS"
-
-        path = Split(path, "file:\")(1)
 
         If Not System.IO.Directory.Exists(path) Then
 
@@ -357,6 +356,7 @@ Public Class frmEasySMS
 
                     If txtMsg.TextLength > clsSMSPack.smsLmt Then
                         uMsgE("Length of some messages exceeds " & clsSMSPack.smsLmt)
+                        w.Close()
                         Cursor = Cursors.Default
                         Exit Sub
                     End If

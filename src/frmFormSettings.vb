@@ -379,7 +379,7 @@ Public Class frmFormSettings
         End Try
     End Sub
 
-    Private Sub chkIncludeSenderCode_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkIncludeSenderCode_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkIncludeSenderCode.CheckedChanged
         Try
             enabledControls()
         Catch ex As Exception

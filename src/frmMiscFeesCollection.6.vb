@@ -118,11 +118,15 @@ Partial Public Class frmMiscFeesCollection
 
     ''' <summary>
     ''' A cheque bill posted no journal, so cancelling only detaches it from its cheque (deleted by
-    ''' deleteChqDet after this).
+    ''' deleteChqDet after this), keeping the cheque's details in the C-prefixed columns.
     ''' </summary>
     Private Sub updateChqDet(ByVal transOb As SqlTransaction)
         Dim ht As New Hashtable
         ht.Add("SerNo", Nothing)
+        ht.Add("CChequeNo", strSQL(txtChequeNo.Text))
+        ht.Add("CChequeDate", sqlDate(dtpChqueDate.Value, True))
+        ht.Add("CChequeBank", strSQL(txtChequeBank.Text))
+        ht.Add("CBankId", cmbCollBank.SelectedValue)
         ht.Add("CancelUserId", gLoginUserId)
         ht.Add("CancelDateTime", strSQL(Now))
         ht.Add("CancelStatus", strSQL("Y"))

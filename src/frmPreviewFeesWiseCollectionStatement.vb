@@ -136,7 +136,7 @@ Public Class frmPreviewFeesWiseCollectionStatement
 
             dtFees = New DataTable
             dtFees = getDataTable(str, conMember, Nothing)
-            If dt.Rows.Count > 0 Then
+            If dtFees.Rows.Count > 0 Then
                 ' With both options ticked, NetAmount is BillAmount. With neither, it is
                 ' TotalAmount. With fine only, it is TotalAmount plus Fine, e.g. 500 + 20 gives
                 ' "520.00". With discount only, it is TotalAmount minus Discount, e.g. 500 - 30

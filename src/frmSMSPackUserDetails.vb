@@ -395,8 +395,8 @@ Public Class frmSMSPackUserDetails
     End Function
 
     ''' <summary>
-    ''' Acts on the grid's current row. Ids of 100 and below are reserved and refused, and those
-    ''' rows are only listed for programmers.
+    ''' Acts on the account loaded by double-click (userPackId), the one isDeletable checked. Ids of
+    ''' 100 and below are reserved and refused, and those rows are only listed for programmers.
     ''' </summary>
     Private Sub deleteSMS()
         '-----------------------------------------------------------------------------------
@@ -405,13 +405,13 @@ Public Class frmSMSPackUserDetails
         '-----------------------------------------------------------------------------------
         With dgvSmsPack.CurrentRow
 
-            ' Skips the blank rows that fillGrid pads the grid with.
-            If Not String.IsNullOrEmpty(.Cells(cxUserPackId).Value) Then 'If user selects a data row
+            ' Only an account loaded into the fields (edit mode) is deleted.
+            If userPackId <> -1 Then 'If user selects a data row
 
-                If .Cells(cxUserPackId).Value > 100 Then
-                    deleteRecords("SMSPackUserDetails", " UserPackId=" & .Cells(cxUserPackId).Value, conMember, Nothing)
+                If userPackId > 100 Then
+                    deleteRecords("SMSPackUserDetails", " UserPackId=" & userPackId, conMember, Nothing)
                 Else
-                    uMsgE("" & .Cells(cxUserPackId).Value & " is Reserved,Deletion Denied")
+                    uMsgE("" & userPackId & " is Reserved,Deletion Denied")
                 End If
             End If
         End With

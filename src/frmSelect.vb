@@ -50,6 +50,7 @@ Public Class frmSelect
     Public Shadows Function ShowDialog() As DialogResult
         gSelectReturnId = -1
         Try
+            showTitleIcon(Me)
             Text = cnstFormCaption
             StartPosition = FormStartPosition.Manual
             Location = New Point(currLeft, currTop)

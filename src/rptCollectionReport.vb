@@ -334,7 +334,7 @@ Public Class rptCollectionReport : Implements IObserver
         If chkShowMisc.Checked = True Then
             ' Fine and Discount are fixed at 0.00 so the second table has the same columns as the
             ' first and the same fill code can read it.
-            wStr = wStr + " SELECT BillNoId,BillNo,BillDate+' '+BillTime AS BillDate,MemberName,MembershipNo,Information4,Information5, Information6,TotalAmount,0.00 AS Fine,0.00 AS Discount,BillAmount,PaymentMode FROM MiscFeesCollection AS FC INNER JOIN Member AS M ON FC.MemberId=M.MemberId " + WhereCond
+            wStr = wStr + " SELECT BillNoId,BillNo,BillDate+' '+BillTime AS BillDate,ISNULL(MemberName,FC.Name) AS MemberName,MembershipNo,Information4,Information5, Information6,TotalAmount,0.00 AS Fine,0.00 AS Discount,BillAmount,PaymentMode FROM MiscFeesCollection AS FC LEFT JOIN Member AS M ON FC.MemberId=M.MemberId " + WhereCond
         End If
         Me.ds = getDataSet(wStr, Nothing, Nothing)
         dtb = ds.Tables(0)

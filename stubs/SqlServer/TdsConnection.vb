@@ -20,7 +20,7 @@ Public Class TdsConnection
                 Dim type, status As Byte
                 Dim r = New TdsReader(ReadMessage(type, status))
                 If (status And &H18) <> 0 Then
-                    session.ResetConnection() : txId = 0 : EnvChange(18, New Byte() {}, New Byte() {})
+                    session.ResetConnection() : txId = 0 : db = session.Database : EnvChange(18, New Byte() {}, New Byte() {})
                 End If
                 Try
                     Select Case type
@@ -119,7 +119,7 @@ Public Class TdsConnection
             Dim b = res(i)
             If b.NewDatabase IsNot Nothing Then EnvChange(1, b.NewDatabase, db) : db = b.NewDatabase
             If b.ErrorNumber <> 0 Then ErrorToken(b.ErrorNumber, b.ErrorSeverity, b.ErrorState, b.ErrorMessage)
-            If b.Columns IsNot Nothing Then WriteResultSet(w, b.Columns, b.Rows)
+            If b.Columns IsNot Nothing Then WriteResultSet(w, b.Columns, If(b.Rows, New List(Of Object())))
             If b.ReturnStatus.HasValue Then status = b.ReturnStatus.Value
             Dim more = isRpc OrElse i < res.Count - 1
             Done(If(isRpc, &HFF, &HFD), If(more, 1, 0) Or If(b.ErrorNumber <> 0 AndAlso b.ErrorSeverity > 10, 2, 0) Or If(b.RowCount >= 0, &H10, 0),

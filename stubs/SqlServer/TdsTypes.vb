@@ -227,9 +227,8 @@ Public Class TdsReader
     End Function
 
     Public Function Bytes(n As Integer) As Byte()
-        Dim b = data.Skip(pos).Take(n).ToArray()
         pos += n
-        Return b
+        Return data.AsSpan(pos - n, n).ToArray()
     End Function
 
     Public Sub Skip(n As Integer)
