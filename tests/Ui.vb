@@ -9,6 +9,7 @@ Imports System.Threading
 Public Module Ui
 
     Private host As Control
+    Private answerTimer As Windows.Forms.Timer
     Private ReadOnly lockObject As New Object
     Private answers As New Queue(Of DialogResult)
     Private lastAnswer As DialogResult = DialogResult.OK
@@ -18,13 +19,13 @@ Public Module Ui
     Private Sub start()
         Dim ready As New ManualResetEvent(False)
         Dim thread As New Thread(Sub()
-                                     setCulture()
                                      host = New Control()
                                      host.CreateControl()
                                      Dim handle As IntPtr = host.Handle
-                                     Dim timer As New Windows.Forms.Timer With {.Interval = 50}
-                                     AddHandler timer.Tick, AddressOf answerMessageBoxes
-                                     timer.Start()
+                                     setCulture()
+                                     answerTimer = New Windows.Forms.Timer With {.Interval = 50}
+                                     AddHandler answerTimer.Tick, AddressOf answerMessageBoxes
+                                     answerTimer.Start()
                                      ready.Set()
                                      Application.Run()
                                  End Sub)
@@ -41,6 +42,8 @@ Public Module Ui
         End SyncLock
         Dim failure As ExceptionDispatchInfo = Nothing
         host.Invoke(Sub()
+                        ' Invoke brings the calling thread's culture along; the program works in its own.
+                        setCulture()
                         Messages.Clear()
                         answers = New Queue(Of DialogResult)(answerList)
                         lastAnswer = If(answerList.Length > 0, answerList.Last, DialogResult.OK)
@@ -56,14 +59,25 @@ Public Module Ui
     Private Sub answerMessageBoxes(ByVal sender As Object, ByVal e As EventArgs)
         For Each box As Form In Application.OpenForms.Cast(Of Form).ToList()
             If box.GetType().Name = "MessageBoxForm" AndAlso box.Visible AndAlso box.DialogResult = DialogResult.None Then
-                Messages.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box)))
+                Messages.Add(CStr(field(box, "msgbox_text")))
                 Dim answer As DialogResult = If(answers.Count > 0, answers.Dequeue(), lastAnswer)
-                Dim buttons() As Button = box.GetType().GetField("buttons", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box)
-                Dim results = buttons.Where(Function(b) b IsNot Nothing).Select(Function(b) b.DialogResult).ToList()
-                box.DialogResult = If(results.Contains(answer), answer, results.First())
+                Dim offered() As DialogResult
+                Select Case CType(field(box, "msgbox_buttons"), MessageBoxButtons)
+                    Case MessageBoxButtons.OKCancel : offered = {DialogResult.OK, DialogResult.Cancel}
+                    Case MessageBoxButtons.YesNo : offered = {DialogResult.Yes, DialogResult.No}
+                    Case MessageBoxButtons.YesNoCancel : offered = {DialogResult.Yes, DialogResult.No, DialogResult.Cancel}
+                    Case MessageBoxButtons.RetryCancel : offered = {DialogResult.Retry, DialogResult.Cancel}
+                    Case MessageBoxButtons.AbortRetryIgnore : offered = {DialogResult.Abort, DialogResult.Retry, DialogResult.Ignore}
+                    Case Else : offered = {DialogResult.OK}
+                End Select
+                box.DialogResult = If(offered.Contains(answer), answer, offered(0))
             End If
         Next
     End Sub
+
+    Private Function field(ByVal box As Form, ByVal name As String) As Object
+        Return box.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box)
+    End Function
 
     ''' <summary>Lets the forms' thread handle its pending messages (shown forms, timers).</summary>
     Public Sub Pump(Optional ByVal milliseconds As Integer = 100)

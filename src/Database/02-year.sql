@@ -178,7 +178,7 @@ CREATE TABLE Member(
     ReleavingReasonId int NULL,
     Remarks varchar(250) NULL,
     QualificationId int NULL,
-    UID bigint NULL,
+    UID decimal(20, 0) NULL,
     PanCardNo varchar(10) NULL,
     OccupationId int NULL,
     CONSTRAINT PK_Member PRIMARY KEY CLUSTERED (MemberId ASC),

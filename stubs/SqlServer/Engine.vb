@@ -60,7 +60,7 @@ Public Class Scope
             Case "@@ROWCOUNT" : Return CStr(S.LastRowCount)
             Case "@@ERROR" : Return CStr(S.LastError)
             Case "@@TRANCOUNT" : Return CStr(S.TranCount)
-            Case "@@IDENTITY" : Return "lastval()"
+            Case "@@IDENTITY" : Return "tsql_identity()"
             Case "@@SPID" : Return "pg_backend_pid()"
             Case "@@VERSION" : Return "'Microsoft SQL Server stand-in on ' || version()"
             Case "@@SERVERNAME" : Return "'127.0.0.1'"
@@ -125,6 +125,7 @@ Public Class SqlSession
     Friend LastRowCount As Integer
     Friend LastError As Integer
     Shared ReadOnly ProcCache As New Dictionary(Of String, ProcDef)
+    Shared ReadOnly Debug As Boolean = Environment.GetEnvironmentVariable("SQLSTANDIN_DEBUG") IsNot Nothing
     Shared ReadOnly Inv As Globalization.CultureInfo = Globalization.CultureInfo.InvariantCulture
 
     ''' <summary>Opens the SQL Server database (PostgreSQL database of the lower-case name); throws if it does not exist.</summary>
@@ -169,9 +170,9 @@ Public Class SqlSession
                 Next
             End If
             RunList(Tsql.Parse(sql), sc)
-        Catch e As TsqlError
-            Record(results, e)
         Catch e As BatchAbort
+        Catch e As Exception
+            Record(results, Unexpected(e))
         End Try
         If params IsNot Nothing Then
             For Each p In params
@@ -195,10 +196,10 @@ Public Class SqlSession
                 If p.IsOutput AndAlso outs.ContainsKey(p.Name) Then p.Value = outs(p.Name)
             Next
             results.Add(New BatchResult With {.ReturnStatus = status})
-        Catch e As TsqlError
-            Record(results, e)
-            results.Add(New BatchResult With {.ReturnStatus = -6})
         Catch e As BatchAbort
+            results.Add(New BatchResult With {.ReturnStatus = -6})
+        Catch e As Exception
+            Record(results, Unexpected(e))
             results.Add(New BatchResult With {.ReturnStatus = -6})
         End Try
         Return results
@@ -262,6 +263,7 @@ Public Class SqlSession
     ''' <summary>Runs one statement; inside a transaction a savepoint undoes only that statement on error.</summary>
     Function Pg(Of T)(sql As String, f As Func(Of NpgsqlCommand, T), Optional verb As String = Nothing, Optional names As Dictionary(Of String, String) = Nothing) As T
         Dim sp = TranCount > 0
+        If Debug Then Console.Error.WriteLine("PG: " & sql)
         If sp Then Raw("SAVEPOINT tsql_sp")
         Try
             Dim r As T
@@ -290,6 +292,11 @@ Public Class SqlSession
 
     ' ---------------- interpreter ----------------
 
+    Shared Function Unexpected(e As Exception) As TsqlError
+        If TypeOf e Is TsqlError Then Return e
+        Return New TsqlError(102, "Incorrect syntax or a construct the SQL Server stand-in does not support (" & e.Message & ").", 15)
+    End Function
+
     Sub Record(results As List(Of BatchResult), e As TsqlError)
         results.Add(New BatchResult With {.ErrorNumber = e.Number, .ErrorMessage = e.Message, .ErrorSeverity = e.Severity, .ErrorState = e.State})
     End Sub
@@ -298,7 +305,11 @@ Public Class SqlSession
         For Each st In list
             If sc.Returned OrElse sc.BreakLoop OrElse sc.ContinueLoop Then Exit For
             Try
-                RunStmt(st, sc)
+                Try
+                    RunStmt(st, sc)
+                Catch e As Exception When Not TypeOf e Is TsqlError AndAlso Not TypeOf e Is BatchAbort
+                    Throw Unexpected(e)
+                End Try
             Catch e As TsqlError When TryDepth = 0
                 LastError = e.Number
                 Record(sc.Results, e)
@@ -474,14 +485,6 @@ Public Class SqlSession
             Case "DATEFORMAT"
                 Dim f = toks(2).Text.ToLowerInvariant()
                 Raw("SET DateStyle = 'ISO, " & If(f.StartsWith("d"), "DMY", If(f.StartsWith("y"), "YMD", "MDY")) & "'")
-            Case "IDENTITY_INSERT"
-                If toks(toks.Count - 1).IsWord("OFF") Then
-                    Dim tb = Tsql.PgName(toks(toks.Count - 2).Text)
-                    Dim col = Scalar("SELECT attname::text FROM pg_attribute WHERE attrelid = " & Tsql.Quote(tb) & "::regclass AND attidentity <> '' LIMIT 1")
-                    If col IsNot Nothing AndAlso Not TypeOf col Is DBNull Then
-                        Scalar($"SELECT setval(pg_get_serial_sequence({Tsql.Quote(tb)}, {Tsql.Quote(col.ToString())}), coalesce((SELECT max({col}) FROM {tb}), 0) + 1, false)")
-                    End If
-                End If
         End Select
     End Sub
 
@@ -640,7 +643,12 @@ Public Class SqlSession
         Dim d = ParseModule(text)
         Dim sc As New Scope(Me, results)
         Bind(d, args, sc)
-        RunList(d.Body, sc)
+        Dim nc = NoCount
+        Try
+            RunList(d.Body, sc)
+        Finally
+            NoCount = nc
+        End Try
         outs = New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
         For i = 0 To d.Params.Count - 1
             If d.Params(i).IsOut Then
@@ -827,7 +835,11 @@ Public Class SqlSession
         Dim pgn = EngineSupport.PgDb(name)
         If TranCount > 0 Then Throw New TsqlError(226, toks(0).Up & " DATABASE statement not allowed within multi-statement transaction.")
         If toks(0).IsWord("CREATE") Then
-            Pg("CREATE DATABASE " & Tsql.PgName(pgn), Function(c) c.ExecuteNonQuery())
+            Try
+                Pg("CREATE DATABASE " & Tsql.PgName(pgn), Function(c) c.ExecuteNonQuery())
+            Catch e As TsqlError When e.Number = 1801
+                Throw New TsqlError(1801, $"Database '{name}' already exists. Choose a different database name.")
+            End Try
             EngineSupport.Forget(pgn)
             EngineSupport.Connect(pgn).Close()
         Else

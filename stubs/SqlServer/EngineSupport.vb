@@ -17,9 +17,10 @@ Public Class DbMeta
 End Class
 
 Public Module EngineSupport
-    Const Version As Integer = 3
+    Const Version As Integer = 4
     ReadOnly Installed As New HashSet(Of String)
     ReadOnly Metas As New Dictionary(Of String, DbMeta)
+    ReadOnly Oids As New Dictionary(Of String, Long)
 
     Public Function PgDb(name As String) As String
         Dim n = If(name, "").Trim().Trim("["c, "]"c).ToLowerInvariant()
@@ -37,7 +38,15 @@ Public Module EngineSupport
         Dim c As New NpgsqlConnection("Host=127.0.0.1;Port=" & Port & ";Username=postgres;Database=" & pgDbName &
                                       ";Pooling=false;Include Error Detail=true;Command Timeout=0" & If(tz.Contains("/") OrElse tz = "UTC", ";Timezone=" & tz, ""))
         c.Open()
-        Using cmd As New NpgsqlCommand("SET DateStyle = 'ISO, MDY'", c) : cmd.ExecuteNonQuery() : End Using
+        Using cmd As New NpgsqlCommand("SET DateStyle = 'ISO, MDY'; SELECT oid::bigint FROM pg_database WHERE datname = current_database()", c)
+            ' a database made anew (by another process) must not use what was cached for the old one
+            Dim oid = CLng(cmd.ExecuteScalar())
+            SyncLock Oids
+                Dim known As Long
+                If Oids.TryGetValue(pgDbName, known) AndAlso known <> oid Then Forget(pgDbName)
+                Oids(pgDbName) = oid
+            End SyncLock
+        End Using
         EnsureSupport(c, pgDbName)
         Return c
     End Function
@@ -337,8 +346,7 @@ CREATE EXTENSION IF NOT EXISTS citext;
 CREATE TABLE IF NOT EXISTS tsql_modules (id serial PRIMARY KEY, name citext NOT NULL UNIQUE, type text NOT NULL, definition text NOT NULL, created timestamp(3) NOT NULL DEFAULT localtimestamp(3));
 CREATE OR REPLACE FUNCTION tsql_version() RETURNS integer LANGUAGE sql IMMUTABLE AS 'SELECT @VERSION';
 -- + joins strings; datetime + string adds the time (or date) the string names; datetime + n adds days
-DROP OPERATOR IF EXISTS + (text, text);
-CREATE OPERATOR + (LEFTARG = text, RIGHTARG = text, FUNCTION = textcat);
+DO $$ BEGIN CREATE OPERATOR + (LEFTARG = text, RIGHTARG = text, FUNCTION = textcat); EXCEPTION WHEN duplicate_function THEN NULL; END $$;
 CREATE OR REPLACE FUNCTION tsql_addtime(timestamp, text) RETURNS timestamp LANGUAGE sql STABLE AS $$
   SELECT CASE WHEN $1 IS NULL OR $2 IS NULL THEN NULL WHEN btrim($2) = '' THEN $1
     WHEN $2 ~ '^\s*\d{1,2}:\d' THEN $1 + ($2::time - time '00:00')
@@ -346,21 +354,15 @@ CREATE OR REPLACE FUNCTION tsql_addtime(timestamp, text) RETURNS timestamp LANGU
 CREATE OR REPLACE FUNCTION tsql_addtime(date, text) RETURNS timestamp LANGUAGE sql STABLE AS 'SELECT tsql_addtime($1::timestamp, $2)';
 CREATE OR REPLACE FUNCTION tsql_adddays(timestamp, integer) RETURNS timestamp LANGUAGE sql IMMUTABLE STRICT AS 'SELECT $1 + $2 * interval ''1 day''';
 CREATE OR REPLACE FUNCTION tsql_subdays(timestamp, integer) RETURNS timestamp LANGUAGE sql IMMUTABLE STRICT AS 'SELECT $1 - $2 * interval ''1 day''';
-DROP OPERATOR IF EXISTS + (timestamp, text);
-CREATE OPERATOR + (LEFTARG = timestamp, RIGHTARG = text, FUNCTION = tsql_addtime);
-DROP OPERATOR IF EXISTS + (date, text);
-CREATE OPERATOR + (LEFTARG = date, RIGHTARG = text, FUNCTION = tsql_addtime);
-DROP OPERATOR IF EXISTS + (timestamp, integer);
-CREATE OPERATOR + (LEFTARG = timestamp, RIGHTARG = integer, FUNCTION = tsql_adddays);
-DROP OPERATOR IF EXISTS - (timestamp, integer);
-CREATE OPERATOR - (LEFTARG = timestamp, RIGHTARG = integer, FUNCTION = tsql_subdays);
+DO $$ BEGIN CREATE OPERATOR + (LEFTARG = timestamp, RIGHTARG = text, FUNCTION = tsql_addtime); EXCEPTION WHEN duplicate_function THEN NULL; END $$;
+DO $$ BEGIN CREATE OPERATOR + (LEFTARG = date, RIGHTARG = text, FUNCTION = tsql_addtime); EXCEPTION WHEN duplicate_function THEN NULL; END $$;
+DO $$ BEGIN CREATE OPERATOR + (LEFTARG = timestamp, RIGHTARG = integer, FUNCTION = tsql_adddays); EXCEPTION WHEN duplicate_function THEN NULL; END $$;
+DO $$ BEGIN CREATE OPERATOR - (LEFTARG = timestamp, RIGHTARG = integer, FUNCTION = tsql_subdays); EXCEPTION WHEN duplicate_function THEN NULL; END $$;
 -- bit: compared with 0 and 1, and set from 0 and 1
 CREATE OR REPLACE FUNCTION tsql_booleq(boolean, integer) RETURNS boolean LANGUAGE sql IMMUTABLE STRICT AS 'SELECT $1 = ($2 <> 0)';
 CREATE OR REPLACE FUNCTION tsql_boolne(boolean, integer) RETURNS boolean LANGUAGE sql IMMUTABLE STRICT AS 'SELECT $1 <> ($2 <> 0)';
-DROP OPERATOR IF EXISTS = (boolean, integer);
-CREATE OPERATOR = (LEFTARG = boolean, RIGHTARG = integer, FUNCTION = tsql_booleq);
-DROP OPERATOR IF EXISTS <> (boolean, integer);
-CREATE OPERATOR <> (LEFTARG = boolean, RIGHTARG = integer, FUNCTION = tsql_boolne);
+DO $$ BEGIN CREATE OPERATOR = (LEFTARG = boolean, RIGHTARG = integer, FUNCTION = tsql_booleq); EXCEPTION WHEN duplicate_function THEN NULL; END $$;
+DO $$ BEGIN CREATE OPERATOR <> (LEFTARG = boolean, RIGHTARG = integer, FUNCTION = tsql_boolne); EXCEPTION WHEN duplicate_function THEN NULL; END $$;
 UPDATE pg_cast SET castcontext = 'a' WHERE castsource = 'integer'::regtype AND casttarget = 'boolean'::regtype;
 -- SUM keeps int for int (as SQL Server does)
 CREATE OR REPLACE AGGREGATE tsql_sum(integer) (SFUNC = int4pl, STYPE = integer);
@@ -460,6 +462,8 @@ CREATE OR REPLACE FUNCTION tsql_dateadd(text, integer, timestamp) RETURNS timest
   SELECT CASE tsql_unit($1) WHEN 'quarter' THEN $3 + $2 * interval '3 month' WHEN 'week' THEN $3 + $2 * interval '7 day'
     ELSE $3 + $2 * ('1 ' || tsql_unit($1))::interval END $$;
 -- catalogue
+CREATE OR REPLACE FUNCTION tsql_identity() RETURNS numeric(38,0) LANGUAGE plpgsql VOLATILE AS $$
+BEGIN RETURN lastval(); EXCEPTION WHEN object_not_in_prerequisite_state THEN RETURN NULL; END $$;
 CREATE OR REPLACE FUNCTION tsql_db_id(text) RETURNS integer LANGUAGE sql STABLE AS $$
   SELECT oid::int FROM pg_database WHERE datname = CASE WHEN lower(btrim($1, '[]')) IN ('master', 'tempdb') THEN 'postgres' ELSE lower(btrim($1, '[]')) END $$;
 DROP VIEW IF EXISTS tsql_sysobjects, tsql_syscolumns, tsql_is_columns, tsql_is_tables, tsql_sysdatabases;

@@ -118,7 +118,7 @@ Public Class TdsConnection
         For i = 0 To res.Count - 1
             Dim b = res(i)
             If b.NewDatabase IsNot Nothing Then EnvChange(1, b.NewDatabase, db) : db = b.NewDatabase
-            If b.ErrorNumber <> 0 Then ErrorToken(b.ErrorNumber, b.ErrorSeverity, b.ErrorState, b.ErrorMessage)
+            If b.ErrorNumber <> 0 OrElse b.ErrorMessage IsNot Nothing Then ErrorToken(b.ErrorNumber, b.ErrorSeverity, b.ErrorState, b.ErrorMessage) ' severity <= 10: INFO (PRINT)
             If b.Columns IsNot Nothing Then WriteResultSet(w, b.Columns, If(b.Rows, New List(Of Object())))
             If b.ReturnStatus.HasValue Then status = b.ReturnStatus.Value
             Dim more = isRpc OrElse i < res.Count - 1

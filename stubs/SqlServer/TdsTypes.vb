@@ -1,6 +1,5 @@
 ' Stands in for Microsoft SQL Server: how its values travel in TDS: result columns (COLMETADATA, ROW) and
 ' the typed parameters of RPC requests.
-Imports System.Numerics
 
 Public Module TdsTypes
     Public ReadOnly Collation As Byte() = {9, 4, &HD0, 0, &H34} ' SQL_Latin1_General_CP1_CI_AS
@@ -49,7 +48,7 @@ Public Module TdsTypes
         Dim types = cols.Select(Function(c, i) TypeOfColumn(c, rows, i)).ToArray()
         w.Write(CByte(&H81)) : w.Write(CUShort(cols.Count))
         For i = 0 To cols.Count - 1
-            w.Write(0) : w.Write(CUShort(If(cols(i).Nullable, 1, 0))) ' user type, flags
+            w.Write(0) : w.Write(CUShort(1)) ' user type; flags: nullable always (else SqlClient reads INTN, BITN ... as fixed-length types)
             Dim t = types(i)
             w.Write(t.T)
             Select Case t.T

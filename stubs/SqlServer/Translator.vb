@@ -24,7 +24,7 @@ Public Class Xlat
     Shared ReadOnly Renames As New Dictionary(Of String, String) From {
         {"ISNULL", "COALESCE"}, {"SUM", "tsql_sum"}, {"LEN", "tsql_len"}, {"CHARINDEX", "tsql_charindex"},
         {"ISNUMERIC", "tsql_isnumeric"}, {"REPLICATE", "repeat"}, {"SPACE", "tsql_space"}, {"QUOTENAME", "tsql_quotename"},
-        {"OBJECT_ID", "tsql_object_id"}, {"DB_ID", "tsql_db_id"}, {"NEWID", "gen_random_uuid"}, {"SCOPE_IDENTITY", "lastval"},
+        {"OBJECT_ID", "tsql_object_id"}, {"DB_ID", "tsql_db_id"}, {"NEWID", "gen_random_uuid"}, {"SCOPE_IDENTITY", "tsql_identity"},
         {"DATALENGTH", "octet_length"}, {"COUNT_BIG", "count"}}
     Shared ReadOnly Specials As New HashSet(Of String) From {
         "CONVERT", "TRY_CONVERT", "CAST", "TRY_CAST", "COUNT", "DATEPART", "DATEDIFF", "DATEADD", "DATENAME", "YEAR", "MONTH", "DAY",
@@ -207,7 +207,7 @@ Public Class Xlat
         ElseIf e - s >= 3 AndAlso T(e - 2).IsWord("AS") AndAlso (T(e - 1).Kind = TK.Str OrElse T(e - 1).Kind = TK.QIdent OrElse T(e - 1).Kind = TK.Word) Then
             aliasTok = T(e - 1) : ee = e - 2
         ElseIf e - s >= 2 AndAlso (T(e - 1).Kind = TK.Str OrElse IsId(e - 1)) AndAlso
-               (T(e - 2).Kind = TK.Word OrElse T(e - 2).Kind = TK.QIdent OrElse T(e - 2).Kind = TK.Str OrElse T(e - 2).Kind = TK.Num OrElse T(e - 2).IsOp(")")) AndAlso
+               (T(e - 2).Kind = TK.Word OrElse T(e - 2).Kind = TK.QIdent OrElse T(e - 2).Kind = TK.Str OrElse T(e - 2).Kind = TK.Num OrElse T(e - 2).Kind = TK.Var OrElse T(e - 2).IsOp(")")) AndAlso
                Not (T(e - 2).Kind = TK.Word AndAlso Tsql.Reserved.Contains(T(e - 2).Text) AndAlso Not T(e - 2).IsWord("END")) Then
             aliasTok = T(e - 1) : ee = e - 1
         End If

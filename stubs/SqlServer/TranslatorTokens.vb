@@ -364,6 +364,12 @@ Public Module Tsql
                     End If
             End Select
             Dim st As New Stmt With {.Kind = "SQL"}
+            If cur.IsOp("(") Then
+                Dim j = Math.Min(M(P), T.Count - 1)
+                While P <= j : st.Toks.Add(T(P)) : P += 1 : End While
+                st.Toks.AddRange(ReadUntilStmt(False, "SELECT"))
+                Return st
+            End If
             st.Toks.Add(cur) : P += 1
             st.Toks.AddRange(ReadUntilStmt(False, cur.Up))
             Return st
@@ -420,6 +426,8 @@ Public Module Tsql
                                 If first = "ALTER" AndAlso Peek(1).IsWord("COLUMN", "CONSTRAINT") Then cont = True
                             Case "WITH"
                                 cont = True
+                            Case "IF"
+                                If prev IsNot Nothing AndAlso prev.IsWord("DATABASE", "TABLE", "VIEW", "INDEX", "PROCEDURE", "PROC", "FUNCTION", "COLUMN", "CONSTRAINT") Then cont = True
                             Case "EXEC", "EXECUTE"
                                 If first = "INSERT" Then cont = True
                         End Select

@@ -1,0 +1,51 @@
+''' <summary>
+''' The program as a user starts it: frmLogin (the startup form) is shown, the seeded administrator
+''' logs in and MainMenu opens; then Utilities > Patch runs once, as after any installation. Every
+''' test that needs the program calls Session.Start first.
+''' </summary>
+Public Module Session
+
+    ''' <summary>The program's default form instances (My.Forms), as its own code reaches them.</summary>
+    Friend ReadOnly Property Forms As Global.MembershipManagement.My.MyProject.MyForms
+        Get
+            Return Global.MembershipManagement.My.MyProject.Forms
+        End Get
+    End Property
+
+    Private started As Boolean
+    Public PatchMessages As List(Of String)
+
+    Public Sub Start()
+        If started Then Return
+        Ui.Run(Sub()
+                   Forms.frmLogin.Show()
+                   Ui.Pump()
+                   Forms.frmLogin.txtUserName.Text = "admin"
+                   Forms.frmLogin.txtPassword.Text = "admin"
+                   Forms.frmLogin.btnOk.PerformClick()
+                   Ui.Pump()
+               End Sub)
+        Ui.Run(Sub()
+                   Forms.MainMenu.mnuPatch.PerformClick()
+                   Forms.frmPatch.btnPatch.PerformClick()
+                   PatchMessages = Ui.Messages.ToList()
+                   Forms.frmPatch.Close()
+               End Sub)
+        started = True
+    End Sub
+
+    ''' <summary>Clicks a menu item and gives back the screen it opened (the active MDI child).</summary>
+    Public Function Open(ByVal item As ToolStripMenuItem) As Form
+        item.PerformClick()
+        Ui.Pump()
+        Return Forms.MainMenu.ActiveMdiChild
+    End Function
+
+    ''' <summary>Runs a query on the year database and gives back the first value.</summary>
+    Public Function Scalar(ByVal sql As String) As Object
+        Using cmd As New SqlClient.SqlCommand(sql, conMember)
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+End Module
