@@ -13,7 +13,7 @@ Public Module Session
     End Property
 
     Private started As Boolean
-    Public PatchMessages As List(Of String)
+    Public LoginMessages, PatchMessages As List(Of String)
 
     Public Sub Start()
         If started Then Return
@@ -24,6 +24,7 @@ Public Module Session
                    Forms.frmLogin.txtPassword.Text = "admin"
                    Forms.frmLogin.btnOk.PerformClick()
                    Ui.Pump()
+                   LoginMessages = Ui.Messages.ToList()
                End Sub)
         Ui.Run(Sub()
                    Forms.MainMenu.mnuPatch.PerformClick()

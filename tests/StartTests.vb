@@ -13,7 +13,7 @@ Public Class StartTests
     Public Sub LoginShowsTheMainWindowAndPatchRunsClean()
         Session.Start()
         Ui.Run(Sub()
-                   Assert.True(Forms.MainMenu.Visible)
+                   Assert.True(Forms.MainMenu.Visible, String.Join("|", Session.LoginMessages))
                    Assert.StartsWith("Membership Management - " & gCompanyName, Forms.MainMenu.Text)
                    Assert.Equal(Date.Today.ToString("dd/MMM/yyyy"), Forms.MainMenu.stripDate.Text)
                    Assert.Equal(New List(Of String) From {"Patch execution completed Successfully"}, Session.PatchMessages)

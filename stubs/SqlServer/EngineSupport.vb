@@ -43,7 +43,7 @@ Public Module EngineSupport
             Dim oid = CLng(cmd.ExecuteScalar())
             SyncLock Oids
                 Dim known As Long
-                If Oids.TryGetValue(pgDbName, known) AndAlso known <> oid Then Forget(pgDbName)
+                If Oids.TryGetValue(pgDbName, known) AndAlso known <> oid Then Forget(pgDbName) : c.ReloadTypes()
                 Oids(pgDbName) = oid
             End SyncLock
         End Using
