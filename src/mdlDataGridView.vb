@@ -26,7 +26,7 @@ Module mdlDataGridView
         dgdWidth = ((dgd.Width - 22) / tWidth)
         iCol = 0
         For Each objWidth In widths
-            dgd.Columns(iCol).Width = objWidth * dgdWidth
+            dgd.Columns(iCol).Width = Math.Max(objWidth * dgdWidth, dgd.Columns(iCol).MinimumWidth)
             If objWidth = 0 Then dgd.Columns(iCol).Visible = False
             iCol = iCol + 1
         Next

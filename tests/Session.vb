@@ -42,6 +42,32 @@ Public Module Session
         Return Forms.MainMenu.ActiveMdiChild
     End Function
 
+    ''' <summary>
+    ''' Opens the purchased SMS option for the test's body only: the Registry value MainMenu compares
+    ''' with (copied from MainMenu.vb, not decoded), then the value as it was.
+    ''' </summary>
+    Public Sub WithSmsGate(ByVal body As Action)
+        Dim seeded As String = Nothing
+        Ui.Run(Sub()
+                   seeded = getRegistry("SMS_OPTION_IN_MEMBERSHIP")
+                   setRegistry("SMS_OPTION_IN_MEMBERSHIP", "‹‰Œ|")
+                   activateMainMenu()
+               End Sub)
+        Try
+            Ui.Run(body)
+        Finally
+            Ui.Run(Sub()
+                       setRegistry("SMS_OPTION_IN_MEMBERSHIP", seeded)
+                       activateMainMenu()
+                   End Sub)
+        End Try
+    End Sub
+
+    ''' <summary>What MainMenu does each time it gets the focus back.</summary>
+    Private Sub activateMainMenu()
+        Forms.MainMenu.GetType().GetMethod("MainMenu_Activated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Forms.MainMenu, {Forms.MainMenu, EventArgs.Empty})
+    End Sub
+
     ''' <summary>Runs a query on the year database and gives back the first value.</summary>
     Public Function Scalar(ByVal sql As String) As Object
         Using cmd As New SqlClient.SqlCommand(sql, conMember)

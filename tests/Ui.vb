@@ -6,6 +6,8 @@ Imports System.Threading
 ''' The program's forms live on one STA thread with a message loop, as in the program; every test
 ''' runs its body there through Ui.Run. Message boxes shown meanwhile are answered by Ui.Answer.
 ''' </summary>
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Module Ui
 
     Private host As Control
@@ -15,6 +17,8 @@ Public Module Ui
     Private lastAnswer As DialogResult = DialogResult.OK
     ''' <summary>The texts of the message boxes answered since the last Ui.Run began.</summary>
     Public Messages As New List(Of String)
+    ''' <summary>Those of them that were error or warning boxes (errorTrap, uMsgE).</summary>
+    Public Errors As New List(Of String)
 
     Private Sub start()
         Dim ready As New ManualResetEvent(False)
@@ -45,6 +49,7 @@ Public Module Ui
                         ' Invoke brings the calling thread's culture along; the program works in its own.
                         setCulture()
                         Messages.Clear()
+                        Errors.Clear()
                         answers = New Queue(Of DialogResult)(answerList)
                         lastAnswer = If(answerList.Length > 0, answerList.Last, DialogResult.OK)
                         Try
@@ -60,6 +65,7 @@ Public Module Ui
         For Each box As Form In Application.OpenForms.Cast(Of Form).ToList()
             If box.GetType().Name = "MessageBoxForm" AndAlso box.Visible AndAlso box.DialogResult = DialogResult.None Then
                 Messages.Add(CStr(field(box, "msgbox_text")))
+                If {"Error", "Warning"}.Contains(field(box, "alert_type").ToString()) Then Errors.Add(Messages.Last)
                 Dim answer As DialogResult = If(answers.Count > 0, answers.Dequeue(), lastAnswer)
                 Dim offered() As DialogResult
                 Select Case CType(field(box, "msgbox_buttons"), MessageBoxButtons)
