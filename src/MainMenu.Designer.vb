@@ -449,6 +449,7 @@ Partial Class MainMenu
         Me.mnuSMS.Name = "mnuSMS"
         Me.mnuSMS.Size = New System.Drawing.Size(58, 26)
         Me.mnuSMS.Text = "SMS"
+        Me.mnuSMS.Visible = False
         '
         'mnuSMSPackUserDetails
         '
