@@ -206,7 +206,7 @@ Public Class frmFeesShedule
             ' Only fee rows, which have a FeesId but no InstallmentId, get an editable checkbox
             ' cell. Header, hidden and blank rows keep a read-only first column.
             If dgvFeesShedule.Rows(i).Cells(cxInstallmentId).Value = Nothing And dgvFeesShedule.Rows(i).Cells(cxFeesId).Value <> Nothing Then
-                dgvFeesShedule.Item(cxCheckBox, i) = wCheckBox
+                uDgdSetCell(dgvFeesShedule, cxCheckBox, i, wCheckBox)
                 dgvFeesShedule.Rows(i).Cells(cxCheckBox).ReadOnly = False
             Else
                 dgvFeesShedule.Rows(i).Cells(cxCheckBox).ReadOnly = True
@@ -641,7 +641,7 @@ Public Class frmFeesShedule
         Dim chkCount As Integer = 0
         ' The pending checkbox edit is committed first so that the row just clicked is counted
         ' with its new value.
-        dgvFeesShedule.CommitEdit(DataGridViewDataErrorContexts.Commit)
+        If dgvFeesShedule.IsCurrentCellDirty Then dgvFeesShedule.CommitEdit(DataGridViewDataErrorContexts.Commit)
 
         For wRow = 0 To dgvFeesShedule.Rows.Count - 1
             If dgvFeesShedule.Rows(wRow).Cells(cxFeesId).Value <> Nothing Then
@@ -821,7 +821,7 @@ Public Class frmFeesShedule
     ''' </summary>
     Private Sub dgvFeesShedule_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvFeesShedule.CellDoubleClick
         Dim chkCount As Integer = 0
-        dgvFeesShedule.CommitEdit(DataGridViewDataErrorContexts.Commit)
+        If dgvFeesShedule.IsCurrentCellDirty Then dgvFeesShedule.CommitEdit(DataGridViewDataErrorContexts.Commit)
 
         For wRow = 0 To dgvFeesShedule.Rows.Count - 1
             If dgvFeesShedule.Rows(wRow).Cells(cxFeesId).Value <> Nothing Then

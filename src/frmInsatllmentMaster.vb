@@ -207,7 +207,7 @@ Public Class frmInsatllmentMaster
             txtInstallment.Text = dgvInstallment.CurrentRow.Cells(cxInstallmentName).Value
 
             If dgvInstallment.CurrentRow.Cells(cxColMonthId).Value <> Nothing Then
-                ddlColMonth.SelectedValue = dgvInstallment.CurrentRow.Cells(cxColMonthId).Value
+                ddlColMonth.SelectedValue = CInt(dgvInstallment.CurrentRow.Cells(cxColMonthId).Value)
             Else
                 ddlColMonth.SelectedIndex = -1
             End If

@@ -310,6 +310,7 @@ Public Class frmMasterGrpSubgrp
     End Sub
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         Try
+            gMasterForm = eMasterForm.mnuCaste ' the castes this list shows, whatever list was opened since
             If isDeletable() Then
                 deleteMaster()
                 refreshForm()
@@ -463,11 +464,6 @@ Public Class frmMasterGrpSubgrp
 
         End Try
 
-    End Sub
-
-    Private Sub frmMasterGrpSubgrp_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        ' Back on this list, the current master is the one it shows (other lists may change it).
-        If MasterTableName <> "" Then gMasterForm = eMasterForm.mnuCaste
     End Sub
 
     Private Sub dgvMaster_Enter(sender As Object, e As EventArgs) Handles dgvMaster.Enter

@@ -500,6 +500,13 @@ Public Class frmMasterView
     Private Sub deleteMaster()
         delMaster(MasterTableName, MasterFieldId)
     End Sub
+    ''' <summary>
+    ''' The user works on this list, so the current master is the one it shows again (an F12 key
+    ''' on another screen may have changed it since).
+    ''' </summary>
+    Private Sub thisKind()
+        If viewKind <> 0 Then gMasterForm = viewKind
+    End Sub
     Private Sub MasterFormShowDialog(ByVal MasterForm As Form)
         MasterForm.ShowDialog()
     End Sub
@@ -517,6 +524,7 @@ Public Class frmMasterView
 
     Private Sub btnNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNew.Click
         Try
+            thisKind()
             refreshForm()
             GridClearCheckAll()
             ' gMasterFieldId may still hold the last ticked row from loadEdit. Setting -1 clears
@@ -530,6 +538,7 @@ Public Class frmMasterView
     End Sub
     Private Sub btnEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit.Click
         Try
+            thisKind()
             edit()
             refreshForm()
             GridClearCheckAll()
@@ -540,6 +549,7 @@ Public Class frmMasterView
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         Try
+            thisKind()
             If isDeletable() Then
                 deleteMaster()
                 refreshForm()
@@ -626,6 +636,7 @@ Public Class frmMasterView
     End Sub
     Private Sub txtSearch_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSearch.TextChanged
         Try
+            thisKind()
             gridSearch()
         Catch ex As Exception
             errorTrap(ex.Message, MasterName)
@@ -659,6 +670,7 @@ Public Class frmMasterView
 
     Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
         Try
+            thisKind()
             uTxtClear(New TextBox() {txtSearch})
             chkSelectAll.Checked = False
 
@@ -696,11 +708,6 @@ Public Class frmMasterView
         End Try
     End Sub
 
-    Private Sub frmMasterView_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        ' Back on this list, the current master is the one it shows (F12 elsewhere may change it).
-        If viewKind <> 0 Then gMasterForm = viewKind
-    End Sub
-
     Private Sub dgvMaster_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgvMaster.Enter
 
     End Sub
@@ -714,6 +721,7 @@ Public Class frmMasterView
 
     Private Sub dgvMaster_CellDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvMaster.CellDoubleClick
         Try
+            thisKind()
             ' A double-click ticks the current row so edit() treats it as the single selection.
             dgvMaster.CurrentRow.Cells(1).Value = True
             edit()

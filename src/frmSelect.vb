@@ -93,15 +93,20 @@ Public Class frmSelect
         Dim da As New SqlClient.SqlDataAdapter(cmd)
         da.Fill(dt)
 
-        dgvSelect.DataSource = dt
+        ' The columns are made here, not generated from the data, so their captions and widths
+        ' stay when the list is shown.
+        dgvSelect.AutoGenerateColumns = False
+        dgvSelect.DataSource = Nothing
+        dgvSelect.Columns.Clear()
         Dim captions() As String = {currCapName1, currCapName2, currCapName3, currCapName4, currCapName5, currCapName6, currCapName7}
-        Dim widths(dgvSelect.Columns.Count - 1) As Double
-        For c As Integer = 1 To dgvSelect.Columns.Count - 1
-            If c <= currCols Then
+        Dim widths(dt.Columns.Count - 1) As Double
+        For c As Integer = 0 To dt.Columns.Count - 1
+            Dim col As New DataGridViewTextBoxColumn With {.DataPropertyName = dt.Columns(c).ColumnName, .SortMode = DataGridViewColumnSortMode.NotSortable}
+            If c >= 1 And c <= currCols Then
                 widths(c) = If(c <= colWidths.Length, colWidths(c - 1), 1)
-                If c <= captions.Length Then dgvSelect.Columns(c).HeaderText = captions(c - 1)
+                If c <= captions.Length Then col.HeaderText = captions(c - 1)
             End If
-            dgvSelect.Columns(c).SortMode = DataGridViewColumnSortMode.NotSortable
+            dgvSelect.Columns.Add(col)
         Next
         ' A list with no width given at all shows its columns evenly.
         If widths.Sum() = 0 Then
@@ -110,6 +115,7 @@ Public Class frmSelect
             Next
         End If
         uDgdSetColumnWidthAuto(dgvSelect, widths)
+        dgvSelect.DataSource = dt
     End Sub
 
     Private Sub pick()

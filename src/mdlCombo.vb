@@ -56,6 +56,7 @@ Module mdlCombo
         Dim mySqlDataAdapter As New SqlClient.SqlDataAdapter(mySqlCommand)
         Ds = New DataSet
         mySqlDataAdapter.Fill(Ds)
+        If addAll Then longKeys(Ds, strBoundColumn)
         ' Ordering is applied by the DataView, not by SQL, so SortOrderField must name a column of
         ' the result.
         DV = New DataView(Ds.Tables(0), "", SortOrderField, DataViewRowState.OriginalRows)
@@ -105,6 +106,7 @@ Module mdlCombo
         Dim mySqlAdaptor As New SqlClient.SqlDataAdapter(mySqlCommand)
         Dim Ds As New DataSet
         mySqlAdaptor.Fill(Ds)
+        If isAddAll Or isAddCustom Or isAddBlank Or isAddNonBlank Then longKeys(Ds, "Id")
         Dim DVW As DataView
         If SortOrderField = "''" Then
             DVW = New DataView(Ds.Tables(0), "", "SortOrder,DDD", DataViewRowState.OriginalRows)
@@ -119,6 +121,23 @@ Module mdlCombo
         cbo.DataSource = DVW.ToTable.Copy
         DVW.Table.Dispose()
 
+    End Sub
+
+    ''' <summary>
+    ''' Gives the key column of the set's table the type Long. The code sets the combos that have
+    ''' the special rows with Long values (-9999L, a Long variable), and Mono's SelectedValue finds
+    ''' an item only when the value has the item's own type.
+    ''' </summary>
+    Private Sub longKeys(ByVal ds As DataSet, ByVal keyColumn As String)
+        Dim dt As DataTable = ds.Tables(0)
+        Dim keyed As DataTable = dt.Clone()
+        keyed.Columns(keyColumn).DataType = GetType(Long)
+        For Each r As DataRow In dt.Rows
+            keyed.Rows.Add(r.ItemArray)
+        Next
+        keyed.AcceptChanges()
+        ds.Tables.Remove(dt)
+        ds.Tables.Add(keyed)
     End Sub
 
     Public Sub ucboClearIndex(ByVal ParamArray cbox() As ComboBox)

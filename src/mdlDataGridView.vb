@@ -51,6 +51,15 @@ Module mdlDataGridView
         End With
     End Sub
 
+    ''' <summary>
+    ''' Puts cell in place of the grid's cell at (col, row). Mono's cell collection inserts on
+    ''' assignment instead of replacing, so the cell that was pushed one place right is taken out.
+    ''' </summary>
+    Sub uDgdSetCell(ByVal dgd As Windows.Forms.DataGridView, ByVal col As Integer, ByVal row As Integer, ByVal cell As Windows.Forms.DataGridViewCell)
+        dgd.Item(col, row) = cell
+        If dgd.Rows(row).Cells.Count > dgd.Columns.Count Then dgd.Rows(row).Cells.RemoveAt(col + 1)
+    End Sub
+
     '''<summary>The procedure uDgdExist is used to 
     '''confirm the existance of the item</summary >
     Public Function uDgdExist(ByVal dgd As Windows.Forms.DataGridView, ByVal searchColumn As Integer, ByVal lastRow As Integer, ByVal searchItem As Object) As Boolean
