@@ -34,7 +34,8 @@ Public Class MenuTests
                    Dim items = reachable(menu.mnuMain.Items).Concat(reachable(menu.tlbMain.Items)).Except({menu.mnuExit, menu.mnuAccounts, menu.mnuPatch}).ToList()
                    Assert.False(menu.mnuSMS.Available)
                    Assert.True(items.Count > 50)
-                   Assert.Empty(openEach(items))
+                   Dim failures = openEach(items)
+                   Assert.True(failures.Count = 0, String.Join(vbLf, failures))
                End Sub)
     End Sub
 
@@ -44,7 +45,8 @@ Public Class MenuTests
         Session.WithSmsGate(Sub()
                                 Dim menu = Forms.MainMenu
                                 Assert.True(menu.mnuSMS.Available)
-                                Assert.Empty(openEach(reachable(menu.mnuSMS.DropDownItems)))
+                                Dim failures = openEach(reachable(menu.mnuSMS.DropDownItems))
+                   Assert.True(failures.Count = 0, String.Join(vbLf, failures))
                             End Sub)
     End Sub
 
