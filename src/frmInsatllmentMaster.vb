@@ -209,7 +209,7 @@ Public Class frmInsatllmentMaster
             If dgvInstallment.CurrentRow.Cells(cxColMonthId).Value <> Nothing Then
                 ddlColMonth.SelectedValue = CInt(dgvInstallment.CurrentRow.Cells(cxColMonthId).Value)
             Else
-                ddlColMonth.SelectedIndex = -1
+                ddlColMonth.SelectedIndex = -1 : ddlColMonth.SelectedIndex = -1 ' a bound list takes its first item at the first -1
             End If
 
             txtSlNo.Text = dgvInstallment.CurrentRow.Cells(cxSlOrder).Value
