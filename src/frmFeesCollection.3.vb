@@ -112,10 +112,10 @@ Partial Public Class frmFeesCollection
                 Dim objSelect As New DataGridViewCheckBoxCell
                 Dim objsubCheck As New DataGridViewCheckBoxCell
                 If dgvFeesCollection.Rows(i).Cells(2).Value <> Nothing And IsDBNull(dgvFeesCollection.Rows(i).Cells(6).Value) = True Then
-                    dgvFeesCollection.Item(0, i) = objSelect
+                    uDgdSetCell(dgvFeesCollection, 0, i, objSelect)
                     dgvFeesCollection.Item(0, i).ReadOnly = False
                 ElseIf IsDBNull(dgvFeesCollection.Rows(i).Cells(6).Value) = False And dgvFeesCollection.Rows(i).Cells(4).Value <> Nothing Then
-                    dgvFeesCollection.Item(1, i) = objsubCheck
+                    uDgdSetCell(dgvFeesCollection, 1, i, objsubCheck)
                     dgvFeesCollection.Item(1, i).ReadOnly = False
                 End If
             Next

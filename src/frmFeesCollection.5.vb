@@ -279,12 +279,12 @@ Partial Public Class frmFeesCollection
             ' 0, and fee rows get a ticked, editable checkbox in column 1.
             If dgvFeesCollection.Rows(i).Cells(2).Value <> Nothing And IsDBNull(dgvFeesCollection.Rows(i).Cells(6).Value) Then
 
-                dgvFeesCollection(0, i) = checkBox
+                uDgdSetCell(dgvFeesCollection, 0, i, checkBox)
                 dgvFeesCollection(0, i).ReadOnly = True
                 dgvFeesCollection(0, i).Value = True
             ElseIf Not IsDBNull(dgvFeesCollection.Rows(i).Cells(6).Value) And dgvFeesCollection.Rows(i).Cells(4).Value <> Nothing Then
 
-                dgvFeesCollection(1, i) = checkBoxx
+                uDgdSetCell(dgvFeesCollection, 1, i, checkBoxx)
                 dgvFeesCollection(1, i).ReadOnly = False
                 dgvFeesCollection(1, i).Value = True
 

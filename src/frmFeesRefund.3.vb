@@ -170,7 +170,7 @@ Partial Public Class frmFeesRefund
 
             If Not IsDBNull(dgvFeesCollection.Rows(j).Cells(4).Value) And _
                 dgvFeesCollection.Rows(j).Cells(1).Value <> Nothing Then
-                dgvFeesCollection(0, j) = chk
+                uDgdSetCell(dgvFeesCollection, 0, j, chk)
                 dgvFeesCollection(0, j).ReadOnly = False
                 dgvFeesCollection(0, j).Value = True
 

@@ -395,7 +395,7 @@ Partial Public Class frmFeesRefund
                 ' Only rows holding a fee get a real checkbox cell. Blank padding rows keep their
                 ' original cell and stay read-only.
                 If IsDBNull(dgvFeesCollection.Rows(rowCounter).Cells(4).Value) = False And dgvFeesCollection.Rows(rowCounter).Cells(1).Value <> Nothing Then
-                    dgvFeesCollection(0, rowCounter) = chkCell
+                    uDgdSetCell(dgvFeesCollection, 0, rowCounter, chkCell)
                     dgvFeesCollection(0, rowCounter).ReadOnly = False
                 Else
                     dgvFeesCollection(0, rowCounter).ReadOnly = True

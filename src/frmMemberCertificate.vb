@@ -321,7 +321,8 @@ Public Class frmMemberCertificate
     Private Function getPath(currentId As Long, certId As Long, pgNo As Long)
         Dim path As String = Application.StartupPath & "\Certificate Images"
         If Directory.Exists(path) Then
-            path = path & "\" & currentId & "\" & certId & "." & pgNo & ".jpg"
+            ' The path goes to GDI+ (Image.FromFile) as given; MONO_IOMAP maps only managed file calls.
+            path = (path & "\" & currentId & "\" & certId & "." & pgNo & ".jpg").Replace("\"c, IO.Path.DirectorySeparatorChar)
             Return path
         End If
         Return ""
@@ -497,7 +498,8 @@ Public Class frmMemberCertificate
         If Not File.Exists(path & "\" & certId & "." & pagNo & ".jpg") Then
             pbCertificate.Image = Image.FromFile(flName)
             If pbCertificate.Image IsNot Nothing Then
-                pbCertificate.Image.Save(path & "\" & certId & "." & pagNo & ".jpg")
+                ' GDI+ gets the path as given (MONO_IOMAP maps only managed file calls).
+                pbCertificate.Image.Save((path & "\" & certId & "." & pagNo & ".jpg").Replace("\"c, IO.Path.DirectorySeparatorChar))
             Else
                 If File.Exists(path & "\" & certId & "." & pagNo & ".jpg") Then
                     File.Delete(path & "\" & certId & "." & pagNo & ".jpg")

@@ -53,7 +53,7 @@ Public Class frmMemberDueList
     Private Sub refreshForm()
         btnPopupName.Focus()
         uTxtClear(txtName, txtMembNo)
-        cboInstallment.SelectedValue = -9999
+        cboInstallment.SelectedValue = -9999L
         memberId = -1
         feesCategoryId = -1
         initFormCaption()
@@ -76,7 +76,7 @@ Public Class frmMemberDueList
             selStr = cboInstallment.SelectedValue
             ucboFillBySort("InstallmentId", "InstallmentName", "Installment", cboInstallment, conMember, False, True, 2, "SlNo")
             cboInstallment.SelectedValue = selStr
-            If cboInstallment.SelectedValue = Nothing Then cboInstallment.SelectedValue = -9999
+            If cboInstallment.SelectedValue = Nothing Then cboInstallment.SelectedValue = -9999L
         End If
 
     End Sub

@@ -101,7 +101,8 @@ Partial Public Class frmMemberRegistration
         informCaption()
         ' This must come after initCombo, because the saved default salutation id can only be
         ' selected once the list is filled.
-        ddlSalutation.SelectedValue = mdlDatabase.getParams("IND_DEFAULT_SALUTID", conMember, Nothing)
+        ' As an Integer, the keys' own type: Mono's SelectedValue matches only that type.
+        ddlSalutation.SelectedValue = CInt(Val(mdlDatabase.getParams("IND_DEFAULT_SALUTID", conMember, Nothing)))
     End Sub
     ''' <summary>
     ''' Captions and membership number settings are read again on every refresh. The proposed serial
@@ -372,7 +373,8 @@ Partial Public Class frmMemberRegistration
         ' left unchanged.
         If IO.File.Exists(fileDirectory & "\" & currentId & ".jpg") = False Then
             If pbContactImg.Image IsNot Nothing Then
-                pbContactImg.Image.Save(fileDirectory & "\" & currentId & ".jpg")
+                ' GDI+ gets the path as given (MONO_IOMAP maps only managed file calls).
+                pbContactImg.Image.Save((fileDirectory & "\" & currentId & ".jpg").Replace("\"c, IO.Path.DirectorySeparatorChar))
             Else
                 If IO.File.Exists(fileDirectory & "\" & currentId & ".jpg") Then
                     IO.File.Delete(fileDirectory & "\" & currentId & ".jpg")

@@ -717,7 +717,7 @@ Public Class frmMemberwise_DCB
                     getFeesId()
                 End If
             Else
-                ctrl.SelectedValue = -9999
+                ctrl.SelectedValue = -9999L
                 If cmbString = clscustomarray.Fees Then
                     contentDelete(clscustomarray.Fees)
                     getFeesId()
@@ -727,11 +727,11 @@ Public Class frmMemberwise_DCB
             ' entry, not with the ticked list. Each assignment to SelectedValue can raise
             ' cboFees_SelectedIndexChanged.
             If chkCustomSelectAll.Checked = True Then
-                ctrl.SelectedValue = -9998
+                ctrl.SelectedValue = -9998L
                 If cmbString = clscustomarray.Fees Then
                     getFeesId()
                 End If
-                ctrl.SelectedValue = -9999
+                ctrl.SelectedValue = -9999L
                 chkCustomSelectAll.Checked = False
             End If
             ctrl.Focus()
@@ -760,7 +760,7 @@ Public Class frmMemberwise_DCB
                 End If
             Next
         Else
-            cboFees.SelectedValue = -9999
+            cboFees.SelectedValue = -9999L
         End If
 
         If dsCustom.Tables(0).Rows.Count > 0 Then
@@ -770,7 +770,7 @@ Public Class frmMemberwise_DCB
                 End If
             Next
         Else
-            cboFees.SelectedValue = -9999
+            cboFees.SelectedValue = -9999L
         End If
 
         If doCheck = 0 Then
@@ -778,7 +778,7 @@ Public Class frmMemberwise_DCB
             If cmbString = clscustomarray.Fees AndAlso ctrl.SelectedIndex = -1 Then
                 contentDelete(clscustomarray.Fees)
             End If
-            ctrl.SelectedValue = -9999
+            ctrl.SelectedValue = -9999L
         End If
         chkCustomSelectAll.Checked = False
     End Sub

@@ -48,7 +48,7 @@ Partial Public Class frmOrganization
         dtpDOJ.Value = Now.Date : dtpInfo7.Value = Now.Date : dtpInfo8.Value = Now.Date : dtpInfo9.Value = Now.Date : dtpDOR.Value = Now.Date
         dtpDOJ.Checked = False : dtpInfo7.Checked = False : dtpInfo8.Checked = False : dtpInfo9.Checked = False : dtpDOR.Checked = False
         informCaption()
-        ddlSalutation.SelectedValue = getParams("ORG_DEFAULT_SALUTID", conMember) '-- set Default Salutation
+        ddlSalutation.SelectedValue = CInt(Val(getParams("ORG_DEFAULT_SALUTID", conMember))) '-- set Default Salutation (Integer, the keys' type, which Mono's SelectedValue needs)
     End Sub
 
     Private Sub informCaption()

@@ -523,7 +523,7 @@ Partial Public Class frmOrganization : Inherits System.Windows.Forms.Form : Impl
         Try
             ' Restores the designation by its stored value from column 2, not by the display text
             ' in column 3.
-            ddlDesignation.SelectedValue = lstviewContacts.SelectedItems(0).SubItems(2).Text
+            ddlDesignation.SelectedValue = CInt(lstviewContacts.SelectedItems(0).SubItems(2).Text) ' the keys' type, for Mono
             txtContName.Text = lstviewContacts.SelectedItems(0).SubItems(4).Text
             txtContAddress.Text = lstviewContacts.SelectedItems(0).SubItems(5).Text
             txtContPhone.Text = lstviewContacts.SelectedItems(0).SubItems(6).Text

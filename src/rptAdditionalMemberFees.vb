@@ -134,6 +134,9 @@ Public Class rptAdditionalMemberFees
         sqlC = New SqlCommand(sql, conStr)
         sqla = New SqlDataAdapter(sqlC)
         dsQuery = New DataSet
+        ' Keys as Long: the special rows are selected with Long values (-9999L), and Mono's
+        ' SelectedValue finds an item only when the value has the item's own type.
+        dsQuery.Tables.Add("Table").Columns.Add("Id", GetType(Long))
         sqla.Fill(dsQuery)
 
         If SortOrderField = "''" Then

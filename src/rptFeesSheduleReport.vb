@@ -130,6 +130,9 @@ Public Class rptFeesSheduleReport
         Dim cmd As New SqlClient.SqlCommand(strSQL, conStr)
         Dim da As New SqlClient.SqlDataAdapter(cmd)
         Dim ds As New DataSet
+        ' Keys as Long: the special rows are selected with Long values (-9999L), and Mono's
+        ' SelectedValue finds an item only when the value has the item's own type.
+        ds.Tables.Add("Table").Columns.Add("Id", GetType(Long))
         da.Fill(ds)
         Dim dv As DataView
         ' With a sort field, the view orders only by dataSortOrderField. The sentinel rows stay on

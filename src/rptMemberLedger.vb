@@ -277,8 +277,8 @@ Public Class rptMemberLedger
                     ") as Receipt,0 as Refund FROM FeesCollectionDet INNER JOIN FeesCollection ON FeesCollectionDet.BillNoId=FeesCollection.BillNoId WHERE FeesCollection.CancelStatus='N'" & wStr & _
                     " GROUP BY FeesCollection.BillNoId,BillDate,FeesCollection.BillNo" & _
                     " UNION ALL SELECT FeesRefund.RefundId as Id,FeesRefund.RefundDate as BillDate,'Refund No: '+ FeesRefund.RefundNo as particular,0 as Receipt,Amount as Refund FROM FeesRefundDet INNER JOIN FeesRefund ON FeesRefundDet.RefundId=FeesRefund.RefundId WHERE FeesRefund.CancelStatus='N'" & wStr2
-        ' Rows come in date order; on one date, by their id.
-        wStr1 &= " Order by 2, 1"
+        ' Rows come in date order; on one date receipts (Refund 0) before refunds, then by id.
+        wStr1 &= " Order by 2, 5, 1"
         dt = getDataTable(wStr1, Nothing, Nothing)
         'display
         dgvMemberLedger.Rows.Add()

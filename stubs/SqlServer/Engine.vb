@@ -298,6 +298,7 @@ Public Class SqlSession
     End Function
 
     Sub Record(results As List(Of BatchResult), e As TsqlError)
+        If Debug Then Console.Error.WriteLine("ERR " & e.Number & ": " & e.Message)
         results.Add(New BatchResult With {.ErrorNumber = e.Number, .ErrorMessage = e.Message, .ErrorSeverity = e.Severity, .ErrorState = e.State})
     End Sub
 
@@ -556,6 +557,7 @@ Public Class SqlSession
             If t.Len > 0 AndAlso s.Length > t.Len AndAlso Not t.Name.EndsWith("text") Then s = s.Substring(0, t.Len)
             Return s
         End If
+        If TypeOf v Is String AndAlso CStr(v).Trim(" "c) = "" AndAlso Array.IndexOf({"int", "integer", "bigint", "smallint", "tinyint", "bit"}, t.Name) >= 0 Then v = 0
         If TypeOf v Is String Then
             Dim r = Scalar("SELECT CAST(" & Tsql.Quote(CStr(v)) & " AS " & t.Pg() & ")")
             Return If(r Is Nothing, DBNull.Value, r)

@@ -17,7 +17,7 @@ Public Class DbMeta
 End Class
 
 Public Module EngineSupport
-    Const Version As Integer = 4
+    Const Version As Integer = 5
     ReadOnly Installed As New HashSet(Of String)
     ReadOnly Metas As New Dictionary(Of String, DbMeta)
     ReadOnly Oids As New Dictionary(Of String, Long)
@@ -358,6 +358,10 @@ DO $$ BEGIN CREATE OPERATOR + (LEFTARG = timestamp, RIGHTARG = text, FUNCTION = 
 DO $$ BEGIN CREATE OPERATOR + (LEFTARG = date, RIGHTARG = text, FUNCTION = tsql_addtime); EXCEPTION WHEN duplicate_function THEN NULL; END $$;
 DO $$ BEGIN CREATE OPERATOR + (LEFTARG = timestamp, RIGHTARG = integer, FUNCTION = tsql_adddays); EXCEPTION WHEN duplicate_function THEN NULL; END $$;
 DO $$ BEGIN CREATE OPERATOR - (LEFTARG = timestamp, RIGHTARG = integer, FUNCTION = tsql_subdays); EXCEPTION WHEN duplicate_function THEN NULL; END $$;
+-- a blank string compared with or put into a column of another type: 0 for int types and bit, as SQL Server converts
+-- it; any other type converts it as before (decimal: error)
+CREATE OR REPLACE FUNCTION tsql_blank(v anyelement, s text) RETURNS anyelement LANGUAGE plpgsql IMMUTABLE AS $$
+BEGIN RETURN CASE WHEN pg_typeof(v) IN ('integer'::regtype, 'bigint'::regtype, 'smallint'::regtype, 'boolean'::regtype) THEN '0' ELSE s END; END $$;
 -- bit: compared with 0 and 1, and set from 0 and 1
 CREATE OR REPLACE FUNCTION tsql_booleq(boolean, integer) RETURNS boolean LANGUAGE sql IMMUTABLE STRICT AS 'SELECT $1 = ($2 <> 0)';
 CREATE OR REPLACE FUNCTION tsql_boolne(boolean, integer) RETURNS boolean LANGUAGE sql IMMUTABLE STRICT AS 'SELECT $1 <> ($2 <> 0)';

@@ -115,11 +115,10 @@ Public Class Xlat
                         i = j + 1 : Continue While
                     End If
                     Emit(If(k.Text = "!<", ">=", If(k.Text = "!>", "<=", k.Text)))
-                Case TK.Str : Emit(Tsql.Quote(k.Text))
+                Case TK.Str, TK.Var : EmitValue(i, a, b)
                 Case TK.Num : Emit(k.Text)
                 Case TK.Bin : Emit("'\x" & k.Text & "'::bytea")
                 Case TK.Raw : Emit(k.Text)
-                Case TK.Var : Emit(R.VarLiteral(k.Text))
                 Case Else
                     Dim nx = If(i + 1 < b, T(i + 1), Nothing)
                     If nx IsNot Nothing AndAlso nx.IsOp(".") AndAlso i + 2 < b AndAlso T(i + 2).IsOp(".") Then i += 3 : Continue While
@@ -155,6 +154,77 @@ Public Class Xlat
             i += 1
         End While
         If limit IsNot Nothing Then Emit("LIMIT " & limit)
+    End Sub
+
+    ''' <summary>A literal or variable; a blank string ('' or spaces) compared with something takes that side's
+    ''' type as SQL Server converts it: 0 for int types and bit, still an error for decimal (tsql_blank).</summary>
+    Sub EmitValue(i As Integer, a As Integer, b As Integer)
+        Dim lit = BlankLit(T(i))
+        If lit IsNot Nothing Then
+            Dim s = -1, e = -1
+            If i - 2 >= a AndAlso IsCmp(T(i - 1)) Then e = i - 1 : s = AtomStart(i - 2, a)
+            If s < 0 AndAlso i + 2 < b AndAlso IsCmp(T(i + 1)) Then s = i + 2 : e = AtomEnd(i + 2, b)
+            Dim other = If(s >= 0 AndAlso e > s, RwStr(s, e), "'")
+            If Not other.StartsWith("'") AndAlso other <> "NULL" Then Emit("tsql_blank(" & other & ", " & lit & ")") : Return
+        End If
+        Emit(If(T(i).Kind = TK.Str, Tsql.Quote(T(i).Text), R.VarLiteral(T(i).Text)))
+    End Sub
+
+    Function BlankLit(k As Tok) As String
+        Dim lit = If(k.Kind = TK.Str, Tsql.Quote(k.Text), If(k.Kind = TK.Var, R.VarLiteral(k.Text), ""))
+        Return If(Regex.IsMatch(lit, "^' *'$"), lit, Nothing)
+    End Function
+
+    Shared Function IsCmp(k As Tok) As Boolean
+        Return k.Kind = TK.Op AndAlso Array.IndexOf({"=", "<>", "!=", "<", ">", "<=", ">=", "!<", "!>"}, k.Text) >= 0
+    End Function
+
+    ''' <summary>Start of the operand (name, a.b, f(...), (...), value) that ends at j; -1 if none.</summary>
+    Function AtomStart(j As Integer, a As Integer) As Integer
+        If T(j).IsOp(")") Then
+            Dim o = M(j)
+            If o < a Then Return -1
+            If o > a AndAlso T(o - 1).Kind = TK.Word AndAlso (Not Tsql.Reserved.Contains(T(o - 1).Text) OrElse T(o - 1).IsWord("CAST", "CONVERT", "LEFT", "RIGHT")) Then o -= 1
+            Return o
+        End If
+        If Not (T(j).IsIdent OrElse T(j).Kind = TK.Var OrElse T(j).Kind = TK.Num OrElse T(j).Kind = TK.Str) Then Return -1
+        While j - 2 >= a AndAlso T(j - 1).IsOp(".") AndAlso T(j - 2).IsIdent
+            j -= 2
+        End While
+        Return j
+    End Function
+
+    ''' <summary>End (exclusive) of the operand that starts at s; -1 if none.</summary>
+    Function AtomEnd(s As Integer, b As Integer) As Integer
+        If T(s).IsOp("(") Then Return Math.Min(M(s), b - 1) + 1
+        If T(s).Kind = TK.Word AndAlso s + 1 < b AndAlso T(s + 1).IsOp("(") Then Return Math.Min(M(s + 1), b - 1) + 1
+        If Not (T(s).IsIdent OrElse T(s).Kind = TK.Var OrElse T(s).Kind = TK.Num OrElse T(s).Kind = TK.Str) Then Return -1
+        Dim e = s + 1
+        While e + 1 < b AndAlso T(e).IsOp(".") AndAlso T(e + 1).IsIdent
+            e += 2
+        End While
+        Return e
+    End Function
+
+    ''' <summary>INSERT INTO t (cols) VALUES (...): a blank string takes its column's type, as SQL Server converts it.</summary>
+    Sub BlankValues()
+        Dim p = 2
+        Dim tb = ObjName(p)
+        If p >= T.Count OrElse Not T(p).IsOp("(") Then Return
+        Dim cols = SplitCommas(p + 1, M(p))
+        Dim v = M(p) + 1
+        If v >= T.Count OrElse Not T(v).IsWord("VALUES") Then Return
+        v += 1
+        While v < T.Count AndAlso T(v).IsOp("(")
+            Dim vals = SplitCommas(v + 1, M(v))
+            For n = 0 To Math.Min(cols.Count, vals.Count) - 1
+                Dim x = vals(n)(0)
+                Dim lit = If(vals(n)(1) - x = 1, BlankLit(T(x)), Nothing)
+                If lit IsNot Nothing Then T(x) = New Tok(TK.Raw, "tsql_blank((SELECT " & Ident(T(cols(n)(0))) & " FROM " & Ident(tb) & " LIMIT 0), " & lit & ")")
+            Next
+            v = M(v) + 1
+            If v < T.Count AndAlso T(v).IsOp(",") Then v += 1
+        End While
     End Sub
 
     Shared Function Catalog(u As String) As String
@@ -322,6 +392,7 @@ Public Class Xlat
             Case "INSERT"
                 Kind = "DML"
                 If Not T(1).IsWord("INTO") Then T.Insert(1, New Tok(TK.Raw, "INTO")) : M = Tsql.Matches(T)
+                BlankValues()
             Case "UPDATE", "DELETE"
                 Kind = "DML"
                 FromRewrite(f)
