@@ -262,6 +262,7 @@ Partial Public Class frmMiscFeesCollection
         End If
         Dim i As Integer = 0
         Me.lblSMSCount.Text = 0
+        If oneSMSChar <= 0 Then Return 0
         Dim iLen As Double
         iLen = txtSMSPreview.TextLength / oneSMSChar
         Dim ilen1 As Integer

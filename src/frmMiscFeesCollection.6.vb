@@ -166,6 +166,11 @@ Partial Public Class frmMiscFeesCollection
             btnPopMember.Focus()
             Return False
         End If
+        ' dtSMS holds the member's row only when the member has a preferred mobile.
+        If dtSMS.Rows.Count = 0 Then
+            uMsgE("There is no MobileNo. for the selected member")
+            Return False
+        End If
         Return True
     End Function
 
