@@ -98,14 +98,14 @@ AbortImport:
                     con.ConnectionString = strSql
                     con.Open()
                 End If
-                Call parameterNewEntry("INCLUDE_SENDER_CODE", "0", "Include Sender name", "U", conMember)
-                Call parameterNewEntry("SENDER_CODE", "", "Name of Sender", "U", conMember)
-                Call parameterNewEntry("SENDER_POSITION", "Top", "Postion of Sender name in Message", "U", conMember)
-                Call parameterNewEntry("LASTYEAR_DUE_TRANSFER", "FALSE", "Yearend Process", "P", conMember)
-                Call parameterNewEntry("LASTYEAR_FEESHEDULE_TRANSFER", "FALSE", "Yearend Process", "P", conMember)
-                Call parameterNewEntry("IND_DEFAULT_SALUTID", "1", "Default Salutation for Individual", "U", conMember)
-                Call parameterNewEntry("ORG_DEFAULT_SALUTID", "5", "Default Salutation for Organization", "U", conMember)
-                Call parameterNewEntry("TYPE_OF_MEMBERS", "I", "Type of Members", "U", conMember)
+                Call parameterNewEntry("INCLUDE_SENDER_CODE", "0", "Include Sender name", "U", con)
+                Call parameterNewEntry("SENDER_CODE", "", "Name of Sender", "U", con)
+                Call parameterNewEntry("SENDER_POSITION", "Top", "Postion of Sender name in Message", "U", con)
+                Call parameterNewEntry("LASTYEAR_DUE_TRANSFER", "FALSE", "Yearend Process", "P", con)
+                Call parameterNewEntry("LASTYEAR_FEESHEDULE_TRANSFER", "FALSE", "Yearend Process", "P", con)
+                Call parameterNewEntry("IND_DEFAULT_SALUTID", "1", "Default Salutation for Individual", "U", con)
+                Call parameterNewEntry("ORG_DEFAULT_SALUTID", "5", "Default Salutation for Organization", "U", con)
+                Call parameterNewEntry("TYPE_OF_MEMBERS", "I", "Type of Members", "U", con)
             Next
         End If
 
@@ -383,7 +383,7 @@ AbortImport:
         Dim sqlText As String
         Dim ds As New DataTable
         sqlText = "SELECT COLUMN_NAME from INFORMATION_SCHEMA.COLUMNS WHERE TABLE_NAME = " & strSQL(tableName) & " AND COLUMN_NAME = " & strSQL(FieldName)
-        ds = getDataTable(sqlText, Nothing, Nothing)
+        ds = getDataTable(sqlText, conval, Nothing)
         If ds.Rows.Count = 0 Then
             If fieldSize = -1 Then
                 sqlText = "ALTER TABLE " & tableName & " ADD  " & FieldName & " " & fieldType
@@ -938,8 +938,8 @@ AbortDeleteRelation:
                     con.ConnectionString = strSql
                     con.Open()
                 End If
-                parameterNewEntry("USER_EMAIL_ID", "", "User Email Id", "U", conMember)
-                parameterNewEntry("EMAIL_VALIDATION_CODE", "", "Email Validation Code", "U", conMember)
+                parameterNewEntry("USER_EMAIL_ID", "", "User Email Id", "U", con)
+                parameterNewEntry("EMAIL_VALIDATION_CODE", "", "Email Validation Code", "U", con)
             Next
         End If
         ' This block sits outside the loop, so it runs once and only against conMember.
