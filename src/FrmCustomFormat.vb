@@ -1079,7 +1079,7 @@ Public Class FrmCustomFormat
                     tbSMSFormat.SelectedIndex = 0
                     initCombo()
                 End If
-                cmbFormat.SelectedValue = gSelCustomFormatID
+                cmbFormat.SelectedValue = CInt(gSelCustomFormatID)
             Else
                 tbSMSFormat.SelectedIndex = 0
                 initCombo()

@@ -78,7 +78,7 @@ Partial Public Class frmFeesCollection
             For i As Integer = 0 To dgvFeesCollection.Rows.Count - 1
                 If dgvFeesCollection.Rows(i).Cells(2).Value <> Nothing And Not IsDBNull(dgvFeesCollection.Rows(i).Cells(4).Value) Then
                     If isRefundablefee(sqlTran, dgvFeesCollection.Rows(i).Cells(4).Value) Then
-                        UpdateClosingAmount(sqlTran, dgvFeesCollection.Rows(i).Cells(4).Value, billNoId)
+                        UpdateClosingAmount(sqlTran, dgvFeesCollection.Rows(i).Cells(4).Value, billNoId, dgvFeesCollection.Rows(i).Cells(2).Value)
                     End If
                 End If
             Next
@@ -129,7 +129,7 @@ Partial Public Class frmFeesCollection
         dtEditFeesDetails = New DataTable
         dtEditFeesDetails = getDataTable(qry, conMember, sqlTran)
     End Sub
-    Private Function UpdateClosingAmount(sqlTran As SqlTransaction, Feesid As Integer, billNoid As Int64) As Double
+    Private Function UpdateClosingAmount(sqlTran As SqlTransaction, Feesid As Integer, billNoid As Int64, installmentId As Long) As Double
         '--create command object and assign dataset
         Dim cmdSelect As New SqlCommand
         Dim da As New SqlDataAdapter
@@ -141,7 +141,7 @@ Partial Public Class frmFeesCollection
 
         Dim FeesCollDetAmt As Double
 
-        strSelect = ("SELECT " & "Amount" & " FROM FeesCollectionDet WHERE FeesId = " & Feesid & " AND BillNoId = " & billNoid)
+        strSelect = ("SELECT " & "Amount" & " FROM FeesCollectionDet WHERE FeesId = " & Feesid & " AND BillNoId = " & billNoid & " AND InstallmentId = " & installmentId)
         cmdSelect = New SqlCommand(strSelect, conMember, sqlTran)
         da = New SqlDataAdapter(cmdSelect)
 

@@ -461,7 +461,7 @@ Partial Public Class frmFeesCollection
                 If (dgvFeesCollection.Rows(i).Cells(2).Value <> Nothing And dgvFeesCollection.Rows(i).Cells(4).Value <> Nothing) Then
                     If isRefundablefee(sqlTran, dgvFeesCollection.Rows(i).Cells(4).Value) Then
 
-                        UpdateClosingAmount(sqlTran, dgvFeesCollection.Rows(i).Cells(4).Value, billNoId)
+                        UpdateClosingAmount(sqlTran, dgvFeesCollection.Rows(i).Cells(4).Value, billNoId, dgvFeesCollection.Rows(i).Cells(2).Value)
 
                     End If
                 End If
@@ -500,7 +500,7 @@ Partial Public Class frmFeesCollection
                 If (dgvFeesCollection.Rows(i).Cells(2).Value <> Nothing And dgvFeesCollection.Rows(i).Cells(4).Value <> Nothing) Then
                     If isRefundablefee(sqlTran, dgvFeesCollection.Rows(i).Cells(4).Value) Then
 
-                        UpdateClosingAmount(sqlTran, dgvFeesCollection.Rows(i).Cells(4).Value, billNoId)
+                        UpdateClosingAmount(sqlTran, dgvFeesCollection.Rows(i).Cells(4).Value, billNoId, dgvFeesCollection.Rows(i).Cells(2).Value)
 
                     End If
                 End If

@@ -88,10 +88,10 @@ Public Class frmFormSettings
         ' The list must be filled before SelectedValue is set. The individual list leaves out
         ' SalutationId 5, and the organization list leaves out 1, 2 and 3.
         ucboFillBySort("SalutationId", "Salutation", "SalutationMaster WHERE SalutationId NOT IN (5) ", ddlSalutIndividual, conMember, True, False, "1", "")
-        ddlSalutIndividual.SelectedValue = getParams("IND_DEFAULT_SALUTID", conMember, Nothing)
+        ddlSalutIndividual.SelectedValue = CInt(Val(getParams("IND_DEFAULT_SALUTID", conMember, Nothing)))
 
         ucboFillBySort("SalutationId", "Salutation", "SalutationMaster WHERE SalutationId NOT IN (1,2,3)", ddlSalutOrganization, conMember, True, False, "1", "")
-        ddlSalutOrganization.SelectedValue = getParams("ORG_DEFAULT_SALUTID", conMember, Nothing)
+        ddlSalutOrganization.SelectedValue = CInt(Val(getParams("ORG_DEFAULT_SALUTID", conMember, Nothing)))
 
         ' Any value other than "I", including an empty one, is treated as organizations. The
         ' salutation of the type not in use is disabled.

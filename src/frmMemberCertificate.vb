@@ -451,7 +451,8 @@ Public Class frmMemberCertificate
     ''' </summary>
     Private Sub deleteEditImg(currentId As Long)
 
-        Dim path As String = Application.StartupPath & "\Certificate Images\" & currentId
+        ' Named with the system's separator, as getPath names the grid's stored pages.
+        Dim path As String = (Application.StartupPath & "\Certificate Images\" & currentId).Replace("\"c, IO.Path.DirectorySeparatorChar)
         If Directory.Exists(path) Then
             Dim files() As String = (Directory.GetFiles(path))
             If files.Length Then

@@ -210,6 +210,7 @@ Partial Public Class frmOrganizationReport
                         Status = "Status:Left"
                     End If
 
+                    rptOrganizationPrint.Close() ' opened anew, so it shows the list now in the grid
                     rptOrganizationPrint.Show()
                     rptOrganizationPrint.BringToFront()
                 Else
