@@ -17,7 +17,7 @@ Public Class DbMeta
 End Class
 
 Public Module EngineSupport
-    Const Version As Integer = 5
+    Const Version As Integer = 6
     ReadOnly Installed As New HashSet(Of String)
     ReadOnly Metas As New Dictionary(Of String, DbMeta)
     ReadOnly Oids As New Dictionary(Of String, Long)
@@ -362,6 +362,17 @@ DO $$ BEGIN CREATE OPERATOR - (LEFTARG = timestamp, RIGHTARG = integer, FUNCTION
 -- it; any other type converts it as before (decimal: error)
 CREATE OR REPLACE FUNCTION tsql_blank(v anyelement, s text) RETURNS anyelement LANGUAGE plpgsql IMMUTABLE AS $$
 BEGIN RETURN CASE WHEN pg_typeof(v) IN ('integer'::regtype, 'bigint'::regtype, 'smallint'::regtype, 'boolean'::regtype) THEN '0' ELSE s END; END $$;
+-- a string compared with an int converts to int (int ranks higher in SQL Server); '' is 0, other non-numbers fail
+CREATE OR REPLACE FUNCTION tsql_int(text) RETURNS integer LANGUAGE sql IMMUTABLE STRICT AS $$SELECT CASE WHEN btrim($1, ' ') = '' THEN 0 ELSE $1::integer END$$;
+DO $$ DECLARE o text; n text; BEGIN
+  FOREACH o IN ARRAY ARRAY['=', '<>', '<', '>', '<=', '>='] LOOP
+    n := CASE o WHEN '=' THEN 'eq' WHEN '<>' THEN 'ne' WHEN '<' THEN 'lt' WHEN '>' THEN 'gt' WHEN '<=' THEN 'le' ELSE 'ge' END;
+    EXECUTE format('CREATE OR REPLACE FUNCTION tsql_ti%s(text, integer) RETURNS boolean LANGUAGE sql IMMUTABLE STRICT AS ''SELECT tsql_int($1) %s $2''', n, o);
+    EXECUTE format('CREATE OR REPLACE FUNCTION tsql_it%s(integer, text) RETURNS boolean LANGUAGE sql IMMUTABLE STRICT AS ''SELECT $1 %s tsql_int($2)''', n, o);
+    BEGIN EXECUTE format('CREATE OPERATOR %s (LEFTARG = text, RIGHTARG = integer, FUNCTION = tsql_ti%s)', o, n); EXCEPTION WHEN duplicate_function THEN NULL; END;
+    BEGIN EXECUTE format('CREATE OPERATOR %s (LEFTARG = integer, RIGHTARG = text, FUNCTION = tsql_it%s)', o, n); EXCEPTION WHEN duplicate_function THEN NULL; END;
+  END LOOP;
+END $$;
 -- bit: compared with 0 and 1, and set from 0 and 1
 CREATE OR REPLACE FUNCTION tsql_booleq(boolean, integer) RETURNS boolean LANGUAGE sql IMMUTABLE STRICT AS 'SELECT $1 = ($2 <> 0)';
 CREATE OR REPLACE FUNCTION tsql_boolne(boolean, integer) RETURNS boolean LANGUAGE sql IMMUTABLE STRICT AS 'SELECT $1 <> ($2 <> 0)';

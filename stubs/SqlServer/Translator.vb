@@ -417,11 +417,13 @@ Public Class Xlat
         If f = "UPDATE" Then
             setAt = FindWord(p, T.Count, "SET")
             frm = FindWord(setAt, T.Count, "FROM")
-            ' SET targets: drop table qualifiers (a.col = ...)
+            ' SET targets: drop table qualifiers (a.col = ...); a blank string takes the target column's type
             For Each it In SplitCommas(setAt + 1, If(frm > 0, frm, T.Count))
                 If it(1) - it(0) > 3 AndAlso T(it(0) + 1).IsOp(".") AndAlso T(it(0) + 3).IsOp("=") Then
                     T(it(0)) = New Tok(TK.Raw, "") : T(it(0) + 1) = New Tok(TK.Raw, "")
                 End If
+                Dim lit = If(frm > 0 AndAlso it(1) - it(0) >= 3 AndAlso T(it(1) - 2).IsOp("="), BlankLit(T(it(1) - 1)), Nothing)
+                If lit IsNot Nothing Then T(it(1) - 1) = New Tok(TK.Raw, "tsql_blank(__u." & Ident(T(it(1) - 3)) & ", " & lit & ")")
             Next
         Else
             frm = If(p < T.Count AndAlso T(p).IsWord("FROM"), p, -1)
