@@ -484,7 +484,7 @@ Partial Public Class frmMemberShipReport
             cntCharacters = clsSMSPack.segSMSLen
         End If
         lblSMSCount.Text = 0
-        If cntSMSSeg < 0 Then
+        If cntCharacters > 0 Then
             cntSMSSeg = rtxtSMS.TextLength / cntCharacters
             segCount = cntSMSSeg
             If cntSMSSeg > segCount Then

@@ -299,7 +299,7 @@ Public Class FeeSetupTests
                Next
                Assert.Equal("1200.00|600.00", row(saved, member))
                Dim bill = AddRow("FeesCollection", "BillNoId,BillNo,BillSerialNo,BillDate,BillTime,MemberId,TotalAmount,Fine,Discount,BillAmount,PaymentMode,CancelStatus,CreateUserId,CreateDateTime",
-                                 "9001", 9001, Today, "10:00", member, 100, 0, 0, 100, "C", "N", 1, Today)
+                                 "9001", 1, Today, "10:00", member, 100, 0, 0, 100, "C", "N", 1, Today)
                Sql("INSERT INTO FeesCollectionDet(BillNoId,InstallmentId,FeesId,Amount) VALUES(@p0,@p1,@p2,100)", bill, installment, fee)
                form.btnDelete.PerformClick()
                Sql("DELETE FROM FeesCollectionDet WHERE BillNoId=@p0", bill)
