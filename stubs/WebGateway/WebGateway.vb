@@ -67,6 +67,10 @@ Module WebGateway
                     "Connection: close" & vbCrLf & vbCrLf
                 stream.Write(Encoding.ASCII.GetBytes(head))
                 stream.Write(bytes)
+                ' Closing only after the client has seen the end of the reply, so it never gets a reset instead.
+                client.Client.Shutdown(SocketShutdown.Send)
+                Do While stream.Read(New Byte(255) {}, 0, 256) > 0
+                Loop
             End Using
         Catch ex As Exception
             Console.WriteLine("{0:HH:mm:ss} connection error: {1}", Date.Now, ex.Message)
