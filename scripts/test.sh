@@ -7,7 +7,7 @@ mkdir -p .run
 dotnet build tests/MembershipManagement.Tests.vbproj -nologo -v q -clp:ErrorsOnly
 bash scripts/services.sh --fresh
 rm -f .run/tests.xml
-MONO_IOMAP=all http_proxy=http://127.0.0.1:8089 xvfb-run -a -s "-screen 0 1280x1024x24" \
+MONO_IOMAP=all http_proxy=http://127.0.0.1:8089 timeout -k 10 2400 xvfb-run -a -s "-screen 0 1280x1024x24" \
   mono tests/bin/Debug/net48/MembershipManagement.Tests.exe 127.0.0.1,1,1 -xml .run/tests.xml "$@" || true
 python3 - <<'PY'
 import sys, xml.etree.ElementTree as ET
