@@ -64,6 +64,7 @@ Public Class UtilitiesTests
            End Sub)
         Dim year As String = getDataTable("SELECT DatabaseName FROM FinancialYear", conReg, Nothing).Rows(0)(0)
         Assert.Equal({"MEMBERSHIP.bak", year & ".bak"}, IO.Directory.GetFiles(IO.Path.Combine(folder, "st-new")).Select(Function(p) IO.Path.GetFileName(p)).OrderBy(Function(n) n.Length).ToArray())
+        IO.Directory.Delete(folder, True)
     End Sub
 
     <Fact>
