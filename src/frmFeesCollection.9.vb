@@ -509,6 +509,7 @@ Partial Public Class frmFeesCollection
                         ' starts from zero.
                         msgSend = 0
                         sendSMS = False
+                        w.Close()
                         refreshSMSFormat()
                         Me.Cursor = Cursors.Default
 

@@ -171,8 +171,8 @@ Partial Public Class frmMiscFeesCollection
 
     Private Sub btnSend_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSend.Click
         Try
-            ' Nothing is validated or logged unless an SMS provider is active.
-            If clsSMSPack.activeProvider() Then
+            ' Nothing is validated or logged unless an SMS provider is active; its balance is fetched for the checks.
+            If clsSMSPack.activeProvider() AndAlso clsSMSPack.showSMSBalance() Then
                 If isValidSend() Then
                     ' The log file is opened and its heading written before the contents are
                     ' built, so every send attempt starts its own section in the log.
@@ -216,6 +216,7 @@ Partial Public Class frmMiscFeesCollection
                     ' so the next send starts from zero.
                     msgSend = 0
                     sendSMS = False
+                    w.Close()
                     refreshSMSFormat()
                     Me.Cursor = Cursors.Default
 

@@ -381,6 +381,7 @@ Partial Public Class rptDueListSummary
                             ' fresh cap. sendMsg does nothing outside this path.
                             msgSend = 0
                             sendSMS = False
+                            w.Close()
 
                             refreshSMSFormat()
                             Me.Cursor = Cursors.Default

@@ -351,7 +351,7 @@ Public Class SmsTests
         Assert.Equal({"9876511111|Received with thanks  st fc Member 1 600.00"}, Sent("st-fc"))
     End Sub
 
-    <Fact(Skip:="frmMiscFeesCollection never asks the balance (smsBal stays 0): see the report to the lead")>
+    <Fact>
     Public Sub MiscReceiptSendsTheBillToItsMember()
         Session.Start()
         Members(AddRow("AreaMaster", "AreaId,Area", "st Misc Area"), "", {"ST MISC MEMBER", "9876522222"})
