@@ -9,7 +9,9 @@ Module Runner
         Dim here As String = IO.Path.GetDirectoryName(GetType(Runner).Assembly.Location)
         Dim runnerArgs As New List(Of String) From {GetType(Runner).Assembly.Location, "-noappdomain", "-noshadow"}
         runnerArgs.AddRange(args.Skip(1))
-        Return AppDomain.CurrentDomain.ExecuteAssembly(IO.Path.Combine(here, "xunit.console.exe"), runnerArgs.ToArray())
+        ' Exit at once when the runner is done: the forms' thread and its windows are not waited for.
+        Environment.Exit(AppDomain.CurrentDomain.ExecuteAssembly(IO.Path.Combine(here, "xunit.console.exe"), runnerArgs.ToArray()))
+        Return 0
     End Function
 
 End Module
