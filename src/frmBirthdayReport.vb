@@ -2075,6 +2075,7 @@ Public Class frmBirthdayReport
                 Dim msgtitle As String = "Send Date and Time       Email-Id                                          Status         Message"
                 LogWriteHeading(msgtitle, w)
                 contentFillEmail()
+                w.Close()
                 If mailFlag = True Then
                     uMsgE("Some messages are not delivered due to invalid Email Id")
                 Else

@@ -524,6 +524,7 @@ Partial Public Class frmFeesCollection
                     logHead = "Send Date and Time       Email-Id                                 Status         Message"
                     LogWriteHeading(logHead, w)
                     contentFillEmail()
+                    w.Close()
                     uMsgE("Email Sent Successfully")
                 End If
             End If

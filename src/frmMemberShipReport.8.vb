@@ -259,6 +259,7 @@ Partial Public Class frmMemberShipReport
                 strHeading = "Send Date and Time       Email-Id                                          Status         Message"
                 LogWriteHeading(strHeading, w)
                 contentFillEmail()
+                w.Close()
                 If mailFlag Then
                     mdlMsgBox.uMsgE("Some messages are not delivered due to invalid Email Id")
                 Else

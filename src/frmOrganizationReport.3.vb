@@ -271,6 +271,7 @@ Partial Public Class frmOrganizationReport
                 heading = "Send Date and Time       Email-Id        Name           Send Status         Message"
                 LogWriteHeading(heading, w)
                 contentFillEmail()
+                w.Close()
 
                 smsTabRefresh()
                 If mailFlag = True Then

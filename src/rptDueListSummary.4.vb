@@ -424,6 +424,7 @@ Partial Public Class rptDueListSummary
                     strhead = "Send Date and Time       Email-Id                             Name                   Status         Message"
                     LogWriteHeading(strhead, w)
                     contentFillEmail()
+                    w.Close()
                     refreshSMSFormat()
 
                     If mailFlag = True Then
