@@ -37,8 +37,8 @@ Public Class DatabaseTests
                    Dim dt As New DataTable
                    dt.Load(cmd.ExecuteReader())
                    Assert.Equal({"InstallmentId", "InstallmentName", "FeesName", "Amount", "Paid", "Balance"}, dt.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName))
-                   Assert.Equal("0042", Session.Scalar("SELECT dbo.FN_Mmgt_GETPIECECODE('0041')"))
-                   Assert.Equal(2, Session.Scalar("SELECT COUNT(*) FROM SalutationMaster WHERE SalutationId IN (4, 5)"))
+                   Assert.Equal("0042", Sql("SELECT dbo.FN_Mmgt_GETPIECECODE('0041')"))
+                   Assert.Equal(2, Sql("SELECT COUNT(*) FROM SalutationMaster WHERE SalutationId IN (4, 5)"))
                    Assert.Equal("I", getParams("TYPE_OF_MEMBERS", conMember))
                End Sub)
     End Sub

@@ -35,13 +35,6 @@ Public Module Session
         started = True
     End Sub
 
-    ''' <summary>Clicks a menu item and gives back the screen it opened (the active MDI child).</summary>
-    Public Function Open(ByVal item As ToolStripMenuItem) As Form
-        item.PerformClick()
-        Ui.Pump()
-        Return Forms.MainMenu.ActiveMdiChild
-    End Function
-
     ''' <summary>
     ''' Opens the purchased SMS option for the test's body only: the Registry value MainMenu compares
     ''' with (copied from MainMenu.vb, not decoded), then the value as it was.
@@ -67,12 +60,5 @@ Public Module Session
     Private Sub activateMainMenu()
         Forms.MainMenu.GetType().GetMethod("MainMenu_Activated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Forms.MainMenu, {Forms.MainMenu, EventArgs.Empty})
     End Sub
-
-    ''' <summary>Runs a query on the year database and gives back the first value.</summary>
-    Public Function Scalar(ByVal sql As String) As Object
-        Using cmd As New SqlClient.SqlCommand(sql, conMember)
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
 
 End Module
