@@ -370,7 +370,7 @@ Partial Public Class frmMemberRegistration
     End Sub
 
 
-    Private Sub ddlReason_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub ddlReason_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ddlReason.KeyDown
         If e.KeyValue = Keys.F12 Then
             gMasterForm = 12
             FrmReleavingReason.ShowDialog()
@@ -433,7 +433,7 @@ Partial Public Class frmMemberRegistration
             End If
         End If
     End Sub
-    Private Sub dtpDOR_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub dtpDOR_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpDOR.ValueChanged
         If Not IsNothing(Me.ActiveControl) Then
             If Me.ActiveControl.Name = "dtpDOR" Then
                 If dtpDOR.Checked = False Then

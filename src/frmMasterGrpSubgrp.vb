@@ -329,6 +329,7 @@ Public Class frmMasterGrpSubgrp
             ' error.
             FillGrid(MasterTableName, "1=1", MasterFieldName)
             GridClearCheckAll()
+            gMasterFieldId = -1
         End Try
     End Sub
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click

@@ -29,6 +29,7 @@ Public Class frmMasterView
     End Sub
     Private Sub initGrid()
         'MASTER VIEW
+        dgvMaster.EndEdit()
         dgvMaster.Columns.Clear()
         uDgdFillHeader(dgvMaster, New String() {"Id", MasterName})
 
@@ -570,6 +571,7 @@ Public Class frmMasterView
             refreshForm()
             FillGrid()
             GridClearCheckAll()
+            gMasterFieldId = -1
         End Try
     End Sub
 

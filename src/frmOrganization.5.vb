@@ -42,7 +42,7 @@ Partial Public Class frmOrganization : Inherits System.Windows.Forms.Form : Impl
         End If
     End Sub
 
-    Private Sub ddlDesignation_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub ddlDesignation_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ddlDesignation.KeyDown
         If e.KeyValue = Keys.F12 Then
             gMasterForm = 9
             FrmDesignation.ShowDialog()
@@ -51,7 +51,7 @@ Partial Public Class frmOrganization : Inherits System.Windows.Forms.Form : Impl
         End If
     End Sub
 
-    Private Sub ddlMemberType_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub ddlMemberType_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ddlMemberType.KeyDown
         If e.KeyValue = Keys.F12 Then
             gMasterForm = 8
             frmMemberType.ShowDialog()
@@ -87,7 +87,7 @@ Partial Public Class frmOrganization : Inherits System.Windows.Forms.Form : Impl
         End If
     End Sub
 
-    Private Sub ddlReason_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub ddlReason_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ddlReason.KeyDown
         If e.KeyValue = Keys.F12 Then
             gMasterForm = 12
             FrmReleavingReason.ShowDialog()
@@ -96,7 +96,7 @@ Partial Public Class frmOrganization : Inherits System.Windows.Forms.Form : Impl
         End If
     End Sub
 
-    Private Sub dtpDOJ_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dtpDOJ_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpDOJ.ValueChanged
         ' Reacts only when this picker has focus, so values set from code while loading are left
         ' alone.
         If Not IsNothing(Me.ActiveControl) Then
@@ -144,7 +144,7 @@ Partial Public Class frmOrganization : Inherits System.Windows.Forms.Form : Impl
         End If
     End Sub
 
-    Private Sub dtpDOR_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dtpDOR_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpDOR.ValueChanged
         If Not IsNothing(Me.ActiveControl) Then
             If Me.ActiveControl.Name = "dtpDOR" Then
                 If Not dtpDOR.Checked Then

@@ -64,9 +64,9 @@ Module mdlGeneral
         Return "Invalid Email Id"
     End Function
 
-    ''' <summary>Mobile numbers separated by commas, each of 10 digits.</summary>
+    ''' <summary>Mobile numbers separated by commas, each of 10 digits, with or without its country code.</summary>
     Function checkMobileValid(ByVal mobiles As String) As Boolean
-        Return checkMobiles(mobiles, 10, 10)
+        Return checkMobiles(mobiles, 10, 15)
     End Function
 
     ''' <summary>Mobile numbers with their country code, separated by commas.</summary>

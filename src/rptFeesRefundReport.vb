@@ -384,21 +384,21 @@ Public Class rptFeesRefundReport : Implements IObserver
     End Sub
 
 
-    Private Sub rdbPMAll_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub rdbPMAll_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdbPMAll.CheckedChanged
         Try
             dgvCollection.Rows.Clear()
         Catch ex As Exception : errorTrap(ex.Message, "Item") : End Try
     End Sub
 
 
-    Private Sub rdbPMCash_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub rdbPMCash_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdbPMCash.CheckedChanged
         Try
             dgvCollection.Rows.Clear()
         Catch ex As Exception : errorTrap(ex.Message, "Item") : End Try
     End Sub
 
 
-    Private Sub rdbPMCheque_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub rdbPMCheque_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdbPMCheque.CheckedChanged
 
         Try
             dgvCollection.Rows.Clear()

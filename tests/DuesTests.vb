@@ -145,6 +145,21 @@ Public Class DuesTests
     End Sub
 
     <Fact>
+    Public Sub RefundReportClearsTheViewedRefundsWhenThePaymentModeChanges()
+        Session.Start()
+        Go(Sub()
+               duesSetup()
+               Dim rr = Screen(Of rptFeesRefundReport)(Forms.MainMenu.mnuFeesRefundReport)
+               rr.rdbPMCash.Checked = True
+               rr.btnView.PerformClick()
+               Assert.NotEqual(0, rr.dgvCollection.RowCount)
+               rr.rdbPMCheque.Checked = True
+               rr.btnPrint.PerformClick()
+               Assert.Equal("No data to print", Ui.Messages.Last())
+           End Sub)
+    End Sub
+
+    <Fact>
     Public Sub MemberLedgerListsAFeesMovementsInDateOrderWithItsBalanceAndPrints()
         Session.Start()
         Go(Sub()

@@ -213,6 +213,42 @@ Public Class MastersTests
     End Sub
 
     <Fact>
+    Public Sub AnEntryTickedWithTheMouseIsDeletedByTheDeleteKeyAndTheListsStillWork()
+        Session.Start()
+        AddRow("AreaMaster", "AreaId,Area", "mt Mouse Area")
+        Go(Sub()
+               Dim view = list(kinds(7))
+               Dim cell = view.dgvMaster.GetCellDisplayRectangle(1, RowOf(view.dgvMaster, 2, "mt Mouse Area"), False)
+               Dim mouse = New MouseEventArgs(MouseButtons.Left, 1, cell.X + cell.Width \ 2, cell.Y + cell.Height \ 2, 0)
+               Raise(view.dgvMaster, "OnMouseDown", mouse)
+               Raise(view.dgvMaster, "OnMouseUp", mouse)
+               Raise(view.dgvMaster, "OnMouseClick", mouse)
+               Raise(view.dgvMaster, "OnKeyDown", New KeyEventArgs(Keys.Delete))
+               Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM AreaMaster WHERE Area='mt Mouse Area'")))
+               Assert.Equal(3, view.dgvMaster.ColumnCount)
+               Assert.Equal(CInt(Sql("SELECT COUNT(*) FROM SalutationMaster")), list(kinds(0)).dgvMaster.Rows.Count)
+               Assert.Equal({"Are you sure you want to Delete  the  Area 'mt Mouse Area'?"}, Ui.Messages)
+           End Sub, DialogResult.Yes)
+    End Sub
+
+    <Fact>
+    Public Sub AfterARefusedDeleteF12AddsANewEntryAndLeavesTheRefusedOneAsItWas()
+        Session.Start()
+        Dim used = AddRow("AreaMaster", "AreaId,Area", "mt Used Area")
+        AddRow("Member", "MemberId,MemberName,FeesCategoryId,AreaId", "mt Area user", 1, used)
+        Go(Sub()
+               Dim view = list(kinds(7))
+               tick(view.dgvMaster, "mt Used Area")
+               view.btnDelete.PerformClick()
+               Detail("mt F12 New Area")
+               Raise(Screen(Of frmMemberRegistration)(Forms.MainMenu.mnuMember).ddlArea, "OnKeyDown", New KeyEventArgs(Keys.F12))
+               Assert.Equal("mt Used Area", Sql("SELECT Area FROM AreaMaster WHERE AreaId=@p0", used))
+               Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM AreaMaster WHERE Area='mt F12 New Area'")))
+               Assert.Equal({"Are you sure you want to Delete  the  Area 'mt Used Area'?", "This Area is in use, it can't be deleted"}, Ui.Messages)
+           End Sub, DialogResult.Yes)
+    End Sub
+
+    <Fact>
     Public Sub CastesAreListedByReligionSearchedAddedRenamedAndDeleted()
         Session.Start()
         Dim religion1 = AddRow("ReligionMaster", "ReligionId,Religion", "mt Religion 1")

@@ -271,6 +271,31 @@ Public Class MembersTests
     End Sub
 
     <Fact>
+    Public Sub F12OnTheReasonDesignationAndMemberTypeListsAddsAnEntryTheListThenOffers()
+        Session.Start()
+        Go(Sub()
+               Dim quickAdd = Sub(list As ComboBox, name As String, table As String)
+                                  Detail(name)
+                                  Raise(list, "OnKeyDown", New KeyEventArgs(Keys.F12))
+                                  list.SelectedValue = Sql("SELECT " & table & "Id FROM " & table & "Master WHERE " & table & "=@p0", name)
+                                  Assert.Equal(name, list.Text)
+                              End Sub
+               quickAdd(registration().ddlReason, "mb F12 Reason", "ReleavingReason")
+               Dim kind As String = getParams("TYPE_OF_MEMBERS", conMember, Nothing)
+               setParams("TYPE_OF_MEMBERS", "O", conMember, Nothing)
+               Try
+                   Dim o = Screen(Of frmOrganization)(Forms.MainMenu.mnuMember)
+                   quickAdd(o.ddlDesignation, "mb F12 Designation", "Designation")
+                   quickAdd(o.ddlMemberType, "mb F12 Member Type", "MemberType")
+                   quickAdd(o.ddlReason, "mb F12 Org Reason", "ReleavingReason")
+               Finally
+                   setParams("TYPE_OF_MEMBERS", kind, conMember, Nothing)
+               End Try
+               Assert.Empty(Ui.Errors)
+           End Sub)
+    End Sub
+
+    <Fact>
     Public Sub CertificatePagesAreAttachedViewedPageByPageReplacedAndDeleted()
         Session.Start()
         Dim member = AddMember("MB SCHOLAR", 1)

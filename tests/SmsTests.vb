@@ -39,9 +39,9 @@ Friend Module Sms
                                        End Sub)
     End Sub
 
-    ''' <summary>Setup: a member's preferred mobile (no country code).</summary>
+    ''' <summary>Setup: a member's preferred mobile with the country code 91, as Registration stores it.</summary>
     Sub Mobile(ByVal memberId As Integer, ByVal number As String)
-        Sql("INSERT INTO MemberMob(MemberId,SlNo,CountryCode,MobNo,PrefredMob) VALUES(@p0,1,'',@p1,'Y')", memberId, number)
+        Sql("INSERT INTO MemberMob(MemberId,SlNo,CountryCode,MobNo,PrefredMob) VALUES(@p0,1,'91',@p1,'Y')", memberId, number)
     End Sub
 
     ''' <summary>Setup: members in an area, each with a preferred mobile (none where Nothing); gives back their ids.</summary>
@@ -348,7 +348,7 @@ Public Class SmsTests
                   NextSecond()
                   Assert.Equal({"Transaction Saved", "SMS Sent Successfully"}, Ui.Messages)
               End Sub)
-        Assert.Equal({"9876511111|Received with thanks  st fc Member 1 600.00"}, Sent("st-fc"))
+        Assert.Equal({"919876511111|Received with thanks  st fc Member 1 600.00"}, Sent("st-fc"))
     End Sub
 
     <Fact>
@@ -374,7 +374,7 @@ Public Class SmsTests
                   NextSecond()
                   Assert.Empty(Ui.Messages)
               End Sub)
-        Assert.Equal({"9876522222|Received from  ST MISC MEMBER 75.00"}, Sent("st-misc"))
+        Assert.Equal({"919876522222|Received from  ST MISC MEMBER 75.00"}, Sent("st-misc"))
     End Sub
 
     <Fact>
@@ -410,7 +410,7 @@ Public Class SmsTests
                        setParams("EMAIL_VALIDATION_CODE", "", conMember, Nothing)
                    End Sub)
         End Try
-        Assert.Equal({"9876510001|Dear ST MEMBER A, meeting at 5", "9876510002|Dear ST MEMBER B, meeting at 5"}, Sent("st-member"))
+        Assert.Equal({"919876510001|Dear ST MEMBER A, meeting at 5", "919876510002|Dear ST MEMBER B, meeting at 5"}, Sent("st-member"))
         Dim mail = Outbox("st-a@example.org").Single()
         Assert.Contains("From: st-office@example.org", mail)
         Assert.EndsWith("Text:" & vbLf & "Dear ST MEMBER A, meeting at 5", mail)
@@ -462,7 +462,7 @@ Public Class SmsTests
                   report.btnSend.PerformClick()
                   Assert.Equal("Your SMS balance is 2.You are attempting to send 3 messages.Do you want to send 2 SMS ?", Ui.Messages.Single())
               End Sub, DialogResult.Yes)
-        Assert.Equal({"9876544441|Happy birthday ST BDAY A", "9876544442|Happy birthday ST BDAY B"}, Sent("st-bday").Skip(1))
+        Assert.Equal({"919876544441|Happy birthday ST BDAY A", "919876544442|Happy birthday ST BDAY B"}, Sent("st-bday").Skip(1))
     End Sub
 
     <Fact>
@@ -485,7 +485,7 @@ Public Class SmsTests
                   NextSecond()
                   Assert.Equal("SMS Sent Successfully", Ui.Messages.Single())
               End Sub)
-        Assert.Equal({"9876555551|Dues pending for  st dl Member 1 700.00", "9876555551|Dues pending for  st dl Member 1 200.00", "9876555552|Dues pending for  st dl Member 2 700.00", "9876555552|Dues pending for  st dl Member 2 200.00"},
+        Assert.Equal({"919876555551|Dues pending for  st dl Member 1 700.00", "919876555551|Dues pending for  st dl Member 1 200.00", "919876555552|Dues pending for  st dl Member 2 700.00", "919876555552|Dues pending for  st dl Member 2 200.00"},
                      Sent("st-dues"))
     End Sub
 
