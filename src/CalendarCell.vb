@@ -20,9 +20,13 @@ Public Class CalendarCell
             CType(DataGridView.EditingControl, _
             CalendarEditingControl)
 
-            ' A value CDate cannot convert, such as DBNull, throws here and is swallowed, leaving
-            ' the picker on its previous date; .Date drops any time part.
-            ctl.Value = CDate(Me.Value).Date
+            ' A null, DBNull or empty value starts the picker on the new-row default date; .Date
+            ' drops any time part.
+            If Me.Value Is Nothing OrElse IsDBNull(Me.Value) OrElse Me.Value.ToString().Length = 0 Then
+                ctl.Value = CDate(Me.DefaultNewRowValue)
+            Else
+                ctl.Value = CDate(Me.Value).Date
+            End If
         Catch ex As Exception
         End Try
     End Sub 'InitializeEditingControl
