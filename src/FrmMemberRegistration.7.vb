@@ -32,7 +32,7 @@ Partial Public Class frmMemberRegistration
                     lstvwItem.SubItems.Add(lstViewEmail.Items(index).SubItems(1).Text)
                     lstvwItem.SubItems.Add(lstViewEmail.Items(index).SubItems(2).Text)
                     lstvwItem.SubItems.Add(lstViewEmail.Items(index).SubItems(3).Text)
-                    lstvwItem.SubItems.Add(lstViewEmail.Items(index).SubItems(4).Text = IIf(lstViewEmail.Items(index).SubItems(3).Text = "Prefered", "Y", "N"))
+                    lstvwItem.SubItems.Add(IIf(lstViewEmail.Items(index).SubItems(3).Text = "Prefered", "Y", "N"))
                     lstViewEmail.Items(index).Remove()
                     ' The row was removed first, so index - 1 now lands just above its former
                     ' upper neighbour.
@@ -75,7 +75,7 @@ Partial Public Class frmMemberRegistration
                     lstvwItem.SubItems.Add(lstViewEmail.Items(index).SubItems(1).Text)
                     lstvwItem.SubItems.Add(lstViewEmail.Items(index).SubItems(2).Text)
                     lstvwItem.SubItems.Add(lstViewEmail.Items(index).SubItems(3).Text)
-                    lstvwItem.SubItems.Add(lstViewEmail.Items(index).SubItems(4).Text = IIf(lstViewEmail.Items(index).SubItems(3).Text = "Prefered", "Y", "N"))
+                    lstvwItem.SubItems.Add(IIf(lstViewEmail.Items(index).SubItems(3).Text = "Prefered", "Y", "N"))
                     lstViewEmail.Items(index).Remove()
                     ' After the removal, the list is one shorter, so index + 1 lands just below
                     ' the former lower neighbour. For example, with A, B, C and B selected (1),
