@@ -36,10 +36,13 @@ Public Class GJGridView : Inherits DataGridView
                     RaiseEvent EnterKeyDown(Me, Nothing)
                 End If
                 Me.getNextCellIndex()
-                Me.CurrentCell = Me.Rows(Me.CurrentRowIndex).Cells(Me.currentColIndex)
+                If Me.currentColIndex <> -1 Then
+                    Me.CurrentCell = Me.Rows(Me.CurrentRowIndex).Cells(Me.currentColIndex)
+                End If
 
             End If
         End If
+        Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
     Private Function getNextCellIndex() As Integer
         If (((Me.CurrentRowIndex = (Me.Rows.Count - 1)) And Not Me.CurrentRow.IsNewRow) AndAlso (Me.Rows.Count <> (Me.CurrentRow.Index + 1))) Then
@@ -93,7 +96,7 @@ Public Class GJGridView : Inherits DataGridView
         RemoveHandler(ByVal value As EventHandler)
             Me.Events.RemoveHandler("OnCellKeyDown", value)
         End RemoveHandler
-        RaiseEvent(ByVal sender As Object, ByVal e As KeyEventArgs)
+        RaiseEvent(ByVal sender As Object, ByVal e As EventArgs)
             CType(Me.Events.Item("OnCellKeyDown"), EventHandler).Invoke(sender, e)
         End RaiseEvent
     End Event
