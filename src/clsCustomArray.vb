@@ -22,7 +22,7 @@ Public Class clsCustomArray
     ''' Must run before contentDelete, which reads Tables(0) and its Name column.
     ''' </summary>
     Public Sub customok()
-        dsCustom.Clear()
+        dsCustom.Tables.Clear()
         dsCustom.Tables.Add()
         dsCustom.Tables(0).Columns.Add("Name")
         dsCustom.Tables(0).Columns.Add("Condition")
