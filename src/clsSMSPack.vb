@@ -76,6 +76,7 @@ Public Class clsSMSPack
                 Return False
             End If
         Catch ex As Exception
+            uMsgE(ex.Message)
             Return False
         End Try
     End Function
@@ -301,8 +302,8 @@ Public Class clsSMSPack
         msg1 = Replace(msg1, ":", "%3A")
         msg1 = Replace(msg1, ";", "%3B")
         msg1 = Replace(msg1, "@", "%40")
-        msg1 = Replace(msg1, Chr(10), "%0a")
         msg1 = Replace(msg1, vbNewLine, "%0a")
+        msg1 = Replace(msg1, Chr(10), "%0a")
         Return msg1
     End Function
 
