@@ -43,10 +43,10 @@ Public Class clsprovidersmsURL
                     ' No "&" is added before this pair. It relies on the base address already
                     ' ending with its separator. For example, key "user" and login "abc" give
                     ' "user=abc".
-                    createUrl = createUrl & ds.Tables(0).Rows(j)("KeyValue") & "=" & ds.Tables(0).Rows(j)("SMSLoginUserName")
+                    createUrl = createUrl & ds.Tables(0).Rows(j)("KeyValue") & "=" & Uri.EscapeDataString(Convert.ToString(ds.Tables(0).Rows(j)("SMSLoginUserName")))
 
                 ElseIf ds.Tables(0).Rows(j)("KeyName") = "SMSLoginPassword" Then
-                    createUrl = createUrl & "&" & ds.Tables(0).Rows(j)("KeyValue") & "=" & strpass
+                    createUrl = createUrl & "&" & ds.Tables(0).Rows(j)("KeyValue") & "=" & Uri.EscapeDataString(If(strpass, ""))
 
                 ElseIf ds.Tables(0).Rows(j)("KeyName") = "SMSSenderId" Then
                     createUrl = createUrl & "&" & ds.Tables(0).Rows(j)("KeyValue") & "=" & ds.Tables(0).Rows(j)("SenderID")
@@ -91,9 +91,9 @@ Public Class clsprovidersmsURL
                 ElseIf ds.Tables(0).Rows(j)("KeyName") = "BalUserName" Then
                     ' Like the send address, this pair has no leading "&" and depends on BalUrl
                     ' coming first.
-                    createBalUrl = createBalUrl & ds.Tables(0).Rows(j)("KeyValue") & "=" & ds.Tables(0).Rows(j)("SMSLoginUserName")
+                    createBalUrl = createBalUrl & ds.Tables(0).Rows(j)("KeyValue") & "=" & Uri.EscapeDataString(Convert.ToString(ds.Tables(0).Rows(j)("SMSLoginUserName")))
                 ElseIf ds.Tables(0).Rows(j)("KeyName") = "BalPassword" Then
-                    createBalUrl = createBalUrl & "&" & ds.Tables(0).Rows(j)("KeyValue") & "=" & strpass
+                    createBalUrl = createBalUrl & "&" & ds.Tables(0).Rows(j)("KeyValue") & "=" & Uri.EscapeDataString(If(strpass, ""))
                 End If
             Next
         End If
