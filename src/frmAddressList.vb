@@ -25,7 +25,7 @@ Public Class frmAddressList
     ''' </summary>
     Private dsCustom As New DataSet
     ''' <summary>
-    ''' Slots 0 to 50, so up to 51 ids.
+    ''' Starts with slots 0 to 50 and grows to fit the custom list when it has more items.
     ''' </summary>
     Private strarray(50) As Integer
     Private index As Integer
@@ -233,6 +233,7 @@ Public Class frmAddressList
 
     Private Sub customOKk()
         ' Collects the ids of ticked items into strarray; index is how many were ticked.
+        If lstCustom.Items.Count > strarray.Length Then ReDim strarray(lstCustom.Items.Count - 1)
         Array.Clear(strarray, 0, strarray.Length)
         index = 0
         For k As Integer = 0 To lstCustom.Items.Count - 1
@@ -273,7 +274,7 @@ Public Class frmAddressList
 
         Dim cstring As String
         Dim ccondition As String
-        ' Only the first index entries are used; the rest of the 51 slots hold zeros from
+        ' Only the first index entries are used; the rest of the slots hold zeros from
         ' Array.Clear.
         For i As Integer = 0 To index - 1
             If i = 0 Then
