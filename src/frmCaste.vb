@@ -136,8 +136,9 @@ Public Class frmCaste
 
             cmbReligion.Focus()
         Catch ex As Exception
-            ' Load errors only reset the cursor; no message is shown.
+            ' Load errors reset the cursor and show a message.
             Cursor = Cursors.Default
+            errorTrap(ex.Message, cnstFrmCaption)
         End Try
     End Sub
 
