@@ -106,11 +106,12 @@ Public Class frmChangeFeeCategory
     End Sub
 
     ''' <summary>
-    ''' strarray has 51 slots (0 to 50). index ends as the count of ticked entries, and customAdd
+    ''' strarray is sized to hold every list entry. index ends as the count of ticked entries, and customAdd
     ''' reads that count.
     ''' </summary>
     Private Sub customOKk()
         'Fill Checked Items of Lists to String Array
+        If lstCustom.Items.Count > strarray.Length Then ReDim strarray(lstCustom.Items.Count - 1)
         Array.Clear(strarray, 0, strarray.Length)
         index = 0
         For i As Integer = 0 To lstCustom.Items.Count - 1
