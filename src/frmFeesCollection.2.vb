@@ -145,8 +145,8 @@ Partial Public Class frmFeesCollection
             Else
                 btnDelete.Enabled = False
             End If
-            sqlRead.Close()
         End If
+        sqlRead.Close()
     End Sub
 
     Private Sub initCombo()
