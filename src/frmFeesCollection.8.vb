@@ -463,7 +463,7 @@ Partial Public Class frmFeesCollection
                     dgvFeesCollection.CurrentCell.Value = CType(sender, TextBox).Text
                     fillTotal()
                 Else
-                    CType(sender, TextBox).Text = paidAmount.ToString("0.00")
+                    CType(sender, TextBox).Text = newPaidAmount.ToString("0.00")
                     dgvFeesCollection.CurrentCell.Value = CType(sender, TextBox).Text
                     uMsgE(("Invalid Amount (Max Amount : " & (newPaidAmount) & ")"))
                 End If
