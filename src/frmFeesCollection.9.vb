@@ -156,7 +156,8 @@ Partial Public Class frmFeesCollection
                 frmPreviewFeesCollection.BringToFront()
             End If
         Catch ex As Exception
-
+            Me.Cursor = Cursors.Default
+            errorTrap(ex.Message, "Item")
         End Try
     End Sub
     ''' <summary>
