@@ -497,7 +497,9 @@ Public Class frmMemberCertificate
         End If
 
         If Not File.Exists(path & "\" & certId & "." & pagNo & ".jpg") Then
+            Dim oldImg As Image = pbCertificate.Image
             pbCertificate.Image = Image.FromFile(flName)
+            If oldImg IsNot Nothing Then oldImg.Dispose()
             If pbCertificate.Image IsNot Nothing Then
                 ' GDI+ gets the path as given (MONO_IOMAP maps only managed file calls).
                 pbCertificate.Image.Save((path & "\" & certId & "." & pagNo & ".jpg").Replace("\"c, IO.Path.DirectorySeparatorChar))
@@ -511,8 +513,8 @@ Public Class frmMemberCertificate
 
     ''' <summary>
     ''' Replaces every certificate record of the member with what is in the grid, inside the
-    ''' caller's transaction. Files deleted or written here stay that way if the transaction is
-    ''' rolled back.
+    ''' caller's transaction. Stored files are deleted or written only after every page's image
+    ''' has loaded; those changes stay if the transaction is rolled back later.
     ''' </summary>
     Private Sub save(ByVal sqlTran As SqlTransaction)
         Dim f As New Hashtable
@@ -524,15 +526,8 @@ Public Class frmMemberCertificate
                                                 " WHERE MemberId =" & memberId & ")", conMember, sqlTran)
         deleteRecords("MemberCertificate", "MemberId=" & memberId, conMember, sqlTran)
 
-        ' Removes stored images whose paths no longer appear in the grid, such as deleted pages
-        ' and pages replaced by a new browse.
-        deleteEditImg(memberId)
         For i = 0 To count - 1
             f.Clear()
-
-            ' A new image for a page that already has a stored file must get rid of that file
-            ' first, because saveImage writes only when the target file is missing.
-            If dgvCertificate.Item(cxStatus, i).Value = 0 Then doDeleteImg(memberId, dgvCertificate.Item(cxCertificateId, i).Value, dgvCertificate.Item(cxPages, i).Value)
 
             '-------- Member Certificate -------
             If dgvCertificate.Item(cxCertificateId, i).Value <> certId Then
@@ -555,6 +550,17 @@ Public Class frmMemberCertificate
             f.Add("MemberCertificateId", memberCertificateId)
             f.Add("PageNo", dgvCertificate.Item(cxPages, i).Value)
             saveRecords("MemberCertificateDet", f, "", conMember, sqlTran)
+            ' A missing or unreadable page image fails here, before any stored file is touched.
+            Image.FromFile(dgvCertificate.Item(cxPath, i).Value).Dispose()
+        Next
+
+        ' Removes stored images whose paths no longer appear in the grid, such as deleted pages
+        ' and pages replaced by a new browse.
+        deleteEditImg(memberId)
+        For i = 0 To count - 1
+            ' A new image for a page that already has a stored file must get rid of that file
+            ' first, because saveImage writes only when the target file is missing.
+            If dgvCertificate.Item(cxStatus, i).Value = 0 Then doDeleteImg(memberId, dgvCertificate.Item(cxCertificateId, i).Value, dgvCertificate.Item(cxPages, i).Value)
 
             '-------  Save Image -------
             saveImage(memberId, dgvCertificate.Item(cxPath, i).Value, dgvCertificate.Item(cxCertificateId, i).Value, dgvCertificate.Item(cxPages, i).Value)
@@ -750,9 +756,6 @@ Public Class frmMemberCertificate
                             addToGrid(.FileName)
                             ddlPageNo.Focus()
                             removeSelection()
-                            ' The stored image for the chosen page is deleted at browse time, not
-                            ' at Save. ddlPageNo still holds the chosen page here.
-                            doDeleteImg(memberId, ddlCertificate.SelectedValue, ddlPageNo.Text)
                         End If
                     End With
                 End Using
