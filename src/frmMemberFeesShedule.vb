@@ -537,8 +537,11 @@ Public Class frmMemberFeesShedule
             If e.KeyValue = Keys.Delete Then
                 If String.IsNullOrWhiteSpace(dgvFeesAmount(cxInstId, dgvFeesAmount.CurrentRow.Index).Value) Then
                     e.SuppressKeyPress = True
-                ElseIf dgvFeesAmount.Rows.Count <= 9 Then
-                    dgvFeesAmount.Rows.Add()
+                Else
+                    grdId = -1
+                    If dgvFeesAmount.Rows.Count <= 9 Then
+                        dgvFeesAmount.Rows.Add()
+                    End If
                 End If
             End If
             If e.KeyValue = Keys.Enter Then
