@@ -341,7 +341,9 @@ Partial Public Class frmMemberRegistration
         Dim imgDir As String = Application.StartupPath & "\ContactPhotos"
         If File.Exists(imgDir & "\" & currentId & ".jpg") Then
             Dim fstream As New FileStream(imgDir & "\" & currentId & ".jpg", FileMode.Open, FileAccess.Read)
-            pbContactImg.Image = Image.FromStream(fstream)
+            Using img As Image = Image.FromStream(fstream)
+                pbContactImg.Image = New Bitmap(img)
+            End Using
             fstream.Close()
             lnkRemovePhoto.Visible = True
             lnkAddPhoto.Visible = False
