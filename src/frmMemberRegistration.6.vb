@@ -246,7 +246,9 @@ Partial Public Class frmMemberRegistration
                     .FilterIndex = 2
                     If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                         ' Image.FromFile keeps the file open for as long as the image is held.
+                        Dim oldImg As System.Drawing.Image = Me.pbContactImg.Image
                         Me.pbContactImg.Image = System.Drawing.Image.FromFile(.FileName)
+                        If oldImg IsNot Nothing Then oldImg.Dispose()
                         Me.pbContactImg.SizeMode = PictureBoxSizeMode.StretchImage
                         Me.lnkRemovePhoto.Visible = True
                         Me.lnkAddPhoto.Visible = False
@@ -262,7 +264,9 @@ Partial Public Class frmMemberRegistration
 
     Private Sub lnkRemovePhoto_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkRemovePhoto.LinkClicked
         Try
+            Dim oldImg As System.Drawing.Image = Me.pbContactImg.Image
             Me.pbContactImg.Image = Nothing
+            If oldImg IsNot Nothing Then oldImg.Dispose()
             If Not Me.pbContactImg.Image Is Nothing Then
                 Me.lnkRemovePhoto.Visible = True
                 Me.lnkAddPhoto.Visible = False
@@ -468,19 +472,18 @@ Partial Public Class frmMemberRegistration
 
             If Not isvalidEmailId() Then Exit Sub
 
-            ' Only one address may be preferred, so every row is cleared before the new or edited
-            ' row takes the flag. This runs before the format and duplicate checks below.
-            If Me.chkEmailPref.Checked = True Then
-                For Each objList In Me.lstViewEmail.Items
-                    objList.SubItems(3).Text = "Not Prefered"
-                    objList.SubItems(4).Text = "N"
-                Next
-            End If
-
             ' An address that passes the format check but already exists adds nothing, yet edit
             ' mode is still cleared below.
             If checkValidEmail(Me.txtEmailId.Text) Then
                 If isEmailExists() = False Then
+                    ' Only one address may be preferred, so every row is cleared before the new
+                    ' or edited row takes the flag. This runs after the format and duplicate checks.
+                    If Me.chkEmailPref.Checked = True Then
+                        For Each objList In Me.lstViewEmail.Items
+                            objList.SubItems(3).Text = "Not Prefered"
+                            objList.SubItems(4).Text = "N"
+                        Next
+                    End If
                     If Me.emailIndex = -1 Then
                         ' The email row layout is: SubItems(0) unused, 1 serial, 2 trimmed
                         ' address, 3 preference label, 4 Y/N flag.
