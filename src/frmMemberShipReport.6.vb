@@ -509,7 +509,10 @@ Partial Public Class frmMemberShipReport
                     pnlCustom.Visible = False
                 Else
                     listCheck(clscustomarray.BloodGroup, cboBloodGroup)
-                    showSelectCustom(cboGender)
+                    showSelectCustom(cboBloodGroup)
+                    lstCustom.Width = 199
+                    pnlCustom.Width = 201
+                    pnlCustom1.Width = 198
                     cmbString = clscustomarray.BloodGroup
                 End If
             End If
@@ -551,7 +554,7 @@ Partial Public Class frmMemberShipReport
         Dim MyFile As String
         ' The sender address is read from the USER_EMAIL_ID parameter on every call.
         From = getParams("USER_EMAIL_ID", conMember, Nothing)
-        MyFile = "http://mailgateway.example/mailgeneral.php?To=" & emailId & "&Subject=Membership&Message=" & message & "&From=" & From
+        MyFile = "http://mailgateway.example/mailgeneral.php?To=" & Uri.EscapeDataString(emailId) & "&Subject=Membership&Message=" & Uri.EscapeDataString(message) & "&From=" & Uri.EscapeDataString(From)
         Dim webClient As New System.Net.WebClient
         Dim strContent As String
         strContent = webClient.DownloadString(MyFile)
