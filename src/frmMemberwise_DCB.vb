@@ -12,7 +12,7 @@ Public Class frmMemberwise_DCB
     Dim clscustomarray As New clsCustomArray
     Dim ctrl As ComboBox
     ''' <summary>
-    ''' Holds indexes 0 to 50, so at most 51 checked Ids fit; index counts how many were stored.
+    ''' Holds at least indexes 0 to 50; customOKk enlarges it to fit every list item. index counts how many were stored.
     ''' </summary>
     Dim strarray(50) As Integer
     Dim txtVl As Integer
@@ -40,6 +40,7 @@ Public Class frmMemberwise_DCB
 #Region " Customised Array Functions"
 #Region " Selection of Multicourse Members"
     Private Sub customOKk()
+        If lstCustom.Items.Count > strarray.Length Then ReDim strarray(lstCustom.Items.Count - 1)
         Array.Clear(strarray, 0, strarray.Length)
         index = 0
         For i As Integer = 0 To lstCustom.Items.Count - 1
