@@ -9,6 +9,8 @@ Partial Public Class frmMiscFeesCollection
     'to save SmsFormat
     Private Sub saveCustomFormat(ByVal sqlTran As SqlTransaction)
         Dim htblSMSFormat As New Hashtable
+        Dim smsContent As String = SMSFormat()
+        If smsContent Is Nothing Then Exit Sub
         If editSMS = True Then
             ' Detail rows are deleted before their header row, and both deletes share the caller's
             ' transaction, so a failed save also restores the old template.
@@ -22,7 +24,7 @@ Partial Public Class frmMiscFeesCollection
         htblSMSFormat.Add("FormatName", strSQL(ddlSMSFormat.Text))
         htblSMSFormat.Add("FormName", strSQL(cnstformCaption))
         ' CustomContent holds the flattened text that fillSmscontent later loads into the preview.
-        htblSMSFormat.Add("CustomContent", strSQL(SMSFormat()))
+        htblSMSFormat.Add("CustomContent", strSQL(smsContent))
         saveRecords("CustomFormat", htblSMSFormat, "", conMember, sqlTran)
         ' With nothing selected, only the header row is written.
         If Me.chkSelectedContents.Items.Count = 0 Then Exit Sub
