@@ -439,9 +439,9 @@ Partial Public Class frmMiscFeesCollection
         Catch ex As Exception
             If blnTrnBegun Then
                 trnItem.Rollback()
-                errorTrap(ex.Message, "Item")
-                Cursor = Cursors.Default
             End If
+            errorTrap(ex.Message, "Item")
+            Cursor = Cursors.Default
         End Try
     End Sub
     Private Sub btnEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit.Click
@@ -494,9 +494,9 @@ Partial Public Class frmMiscFeesCollection
         Catch ex As Exception
             If blnTrnBegun Then
                 trnItem.Rollback()
-                errorTrap(ex.Message, "Item")
-                Cursor = Cursors.Default
             End If
+            errorTrap(ex.Message, "Item")
+            Cursor = Cursors.Default
         End Try
     End Sub
     Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
