@@ -184,9 +184,10 @@ Partial Public Class frmMiscFeesCollection
                     Call contentFill()
                     If dtSMS.Rows.Count > 0 Then
                         ' The send stops here, before any message goes out, when the first row's
-                        ' MsgLen is over smsLmt; the log file opened above stays open on this
+                        ' MsgLen is over smsLmt; the log file opened above is closed on this
                         ' exit.
                         If dtSMS.Rows(0)("MsgLen") > clsSMSPack.smsLmt Then
+                            w.Close()
                             uMsgE("Length of  messages exceeds " & clsSMSPack.smsLmt)
                             Me.Cursor = Cursors.Default
                             Exit Sub
