@@ -240,14 +240,10 @@ Partial Public Class frmOrganization
             isValidSave = False
             uTxtClear(txtName)
             txtName.Focus()
-        ElseIf Trim(txtEmailId.Text) <> vbNullString Then
-            If Not checkValidEmail(txtEmailId.Text) Then
-                uMsgE("Invalid Email-ID")
-                isValidSave = False
-                txtEmailId.Focus()
-            Else
-                isValidSave = True
-            End If
+        ElseIf Trim(txtEmailId.Text) <> vbNullString AndAlso Not checkValidEmail(txtEmailId.Text) Then
+            uMsgE("Invalid Email-ID")
+            isValidSave = False
+            txtEmailId.Focus()
         ElseIf Trim(txtContEmail.Text) <> vbNullString Then
             If Not checkValidEmail(txtContEmail.Text) Then
                 uMsgE("Invalid Contact Email-ID")
