@@ -21,6 +21,8 @@ Partial Public Class frmOrganization
                 ' again with its own unchanged number does not count as a duplicate.
                 strSQL = "SELECT 1 FROM Member WHERE SerialNo=@SerialNo AND MemberId<>" & memberId
             End If
+        Else
+            Return False
         End If
 
         cmd = New SqlCommand(strSQL, conMember)
