@@ -189,10 +189,10 @@ Partial Public Class frmOrganization
                 lstView.SubItems.Add(.Item("DesignationId"))
                 lstView.SubItems.Add(.Item("Designation"))
                 lstView.SubItems.Add(.Item("Name"))
-                lstView.SubItems.Add(.Item("Address"))
-                lstView.SubItems.Add(.Item("Phone"))
-                lstView.SubItems.Add(.Item("MobNo"))
-                lstView.SubItems.Add(.Item("Email"))
+                lstView.SubItems.Add(.Item("Address").ToString)
+                lstView.SubItems.Add(.Item("Phone").ToString)
+                lstView.SubItems.Add(.Item("MobNo").ToString)
+                lstView.SubItems.Add(.Item("Email").ToString)
                 lstView.SubItems.Add(.Item("PreferedContact"))
                 lstView.SubItems.Add(.Item("ContactPrefer"))
 
@@ -377,9 +377,13 @@ Partial Public Class frmOrganization
             ' Rollback runs only when the transaction was begun and not yet committed.
             If blnTrnStarted Then objSqlTransaction.Rollback()
 
-            ' Every exception here is reported as a duplicate membership number, including
-            ' failures that have nothing to do with the number.
-            uMsgE("Membership No. Already Exists")
+            ' A Membership No. already held breaks the unique index on SerialNo (2601); any
+            ' other failure reports its own message.
+            If TypeOf ex Is SqlException AndAlso CType(ex, SqlException).Number = 2601 Then
+                uMsgE("Membership No. Already Exists")
+            Else
+                errorTrap(ex.Message, "Item")
+            End If
             txtMembershipNo.Focus()
             cursor = Cursors.Default
         End Try
