@@ -182,18 +182,17 @@ Partial Public Class frmOrganization : Inherits System.Windows.Forms.Form : Impl
             Dim lstEmail As New ListViewItem
             Dim count As Integer = lstViewEmail.Items.Count
             If isvalidEmailId() Then
-                ' Checking "preferred" first marks every existing row as not preferred, so at most
-                ' one row carries "Y". This runs before the address is validated or checked for
-                ' duplicates.
-                If chkEmailPref.Checked Then
-                    For Each lst As ListViewItem In lstViewEmail.Items
-                        lst.SubItems(3).Text = "Not Prefered"
-                        lst.SubItems(4).Text = "N"
-                    Next
-                End If
-
                 If checkValidEmail(txtEmailId.Text) Then
                     If isEmailExists() = False Then
+                        ' Checking "preferred" first marks every existing row as not preferred, so at most
+                        ' one row carries "Y". This runs after the address is validated and checked for
+                        ' duplicates.
+                        If chkEmailPref.Checked Then
+                            For Each lst As ListViewItem In lstViewEmail.Items
+                                lst.SubItems(3).Text = "Not Prefered"
+                                lst.SubItems(4).Text = "N"
+                            Next
+                        End If
                         ' An emailIndex of -1 means a new row is appended. Any other value is the
                         ' row position, taken on double-click, whose cells are overwritten in
                         ' place.
@@ -259,11 +258,12 @@ Partial Public Class frmOrganization : Inherits System.Windows.Forms.Form : Impl
                     emailItem.SubItems.Add(lstViewEmail.Items(ind).SubItems(1).Text)
                     emailItem.SubItems.Add(lstViewEmail.Items(ind).SubItems(2).Text)
                     emailItem.SubItems.Add(lstViewEmail.Items(ind).SubItems(3).Text)
-                    emailItem.SubItems.Add(lstViewEmail.Items(ind).SubItems(4).Text = IIf(lstViewEmail.Items(ind).SubItems(3).Text = "Prefered", "Y", "N"))
+                    emailItem.SubItems.Add(lstViewEmail.Items(ind).SubItems(4).Text)
 
                     lstViewEmail.Items(ind).Remove()
                     lstViewEmail.Items.Insert(ind - 1, emailItem)
                     lstViewEmail.Items(ind - 1).Selected = True
+                    emailIndex = -1
 
                     ' Positions are rewritten after every move so column 1 always reads 1..n in
                     ' display order. For example, moving row 3 up makes the old row 2 read 3.
@@ -297,11 +297,12 @@ Partial Public Class frmOrganization : Inherits System.Windows.Forms.Form : Impl
                     emailItem.SubItems.Add(lstViewEmail.Items(ind).SubItems(1).Text)
                     emailItem.SubItems.Add(lstViewEmail.Items(ind).SubItems(2).Text)
                     emailItem.SubItems.Add(lstViewEmail.Items(ind).SubItems(3).Text)
-                    emailItem.SubItems.Add(lstViewEmail.Items(ind).SubItems(4).Text = IIf(lstViewEmail.Items(ind).SubItems(3).Text = "Prefered", "Y", "N"))
+                    emailItem.SubItems.Add(lstViewEmail.Items(ind).SubItems(4).Text)
 
                     lstViewEmail.Items(ind).Remove()
                     lstViewEmail.Items.Insert(ind + 1, emailItem)
                     lstViewEmail.Items(ind + 1).Selected = True
+                    emailIndex = -1
 
                     For i As Integer = 0 To lstViewEmail.Items.Count - 1
                         lstViewEmail.Items(i).SubItems(1).Text = i + 1
@@ -460,11 +461,12 @@ Partial Public Class frmOrganization : Inherits System.Windows.Forms.Form : Impl
                 contactsItem.SubItems.Add(lstviewContacts.Items(ind).SubItems(9).Text)
                 ' Copies columns 1-10 of the selected row into a fresh item before it is removed
                 ' and reinserted one place higher.
-                contactsItem.SubItems.Add(lstviewContacts.Items(ind).SubItems(10).Text = IIf(lstviewContacts.Items(ind).SubItems(9).Text = "Prefered", "Y", "N"))
+                contactsItem.SubItems.Add(lstviewContacts.Items(ind).SubItems(10).Text)
 
                 lstviewContacts.Items(ind).Remove()
                 lstviewContacts.Items.Insert(ind - 1, contactsItem)
                 lstviewContacts.Items(ind - 1).Selected = True
+                contIndex = -1
 
                 For i As Integer = 0 To lstviewContacts.Items.Count - 1
                     lstviewContacts.Items(i).SubItems(1).Text = i + 1
@@ -499,11 +501,12 @@ Partial Public Class frmOrganization : Inherits System.Windows.Forms.Form : Impl
                     contactsItem.SubItems.Add(lstviewContacts.Items(ind).SubItems(7).Text)
                     contactsItem.SubItems.Add(lstviewContacts.Items(ind).SubItems(8).Text)
                     contactsItem.SubItems.Add(lstviewContacts.Items(ind).SubItems(9).Text)
-                    contactsItem.SubItems.Add(lstviewContacts.Items(ind).SubItems(10).Text = IIf(lstviewContacts.Items(ind).SubItems(9).Text = "Prefered", "Y", "N"))
+                    contactsItem.SubItems.Add(lstviewContacts.Items(ind).SubItems(10).Text)
 
                     lstviewContacts.Items(ind).Remove()
                     lstviewContacts.Items.Insert(ind + 1, contactsItem)
                     lstviewContacts.Items(ind + 1).Selected = True
+                    contIndex = -1
 
                     ' Renumbers column 1 to match the new order after the move.
                     For i As Integer = 0 To lstviewContacts.Items.Count - 1
