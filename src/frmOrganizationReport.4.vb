@@ -439,7 +439,7 @@ Partial Public Class frmOrganizationReport
                     End If
                 End If
                 If mob = True And dtmembSMS.Rows(i).Item("SMS") <> "" Then
-                    If msgSend >= clsSMSPack.smsBal Then
+                    If msgSend + dtmembSMS.Rows(i).Item("MsgCount") > clsSMSPack.smsBal Then
                         Exit For
                     End If
                     msgSend = msgSend + dtmembSMS.Rows(i).Item("MsgCount")
