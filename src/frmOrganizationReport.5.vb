@@ -202,14 +202,19 @@ Partial Public Class frmOrganizationReport
             gSelCustomFormatID = cmbFormat.SelectedValue
             fmt = New FrmCustomFormat
             fmt.hidefields("O")
-            fmt.ShowDialog()
+            fmt.StartPosition = FormStartPosition.Manual
             fmt.Location = New Point(tbSendSms.Left + Me.Left, tbSendSms.Top + Me.Top)
             fmt.BringToFront()
+            fmt.ShowDialog()
+            fmt.Dispose()
             ' The refill runs with flagload at 0 so cmbFormat_SelectedIndexChanged does not fire
             ' while the list is rebuilt.
             flagload = 0
-            ucboFillBySort("FormatId", "FormatName", "CustomFormat where FormName is null ", cmbFormat, conMember, False, False, 2, "")
-            flagload = 1
+            Try
+                ucboFillBySort("FormatId", "FormatName", "CustomFormat where FormName is null ", cmbFormat, conMember, False, False, 2, "")
+            Finally
+                flagload = 1
+            End Try
             ' When the dialog leaves no format chosen but the combo still has one, the message tab
             ' is refreshed.
             If cmbFormat.SelectedValue <> -1 And gSelCustomFormatID = -1 Then
