@@ -98,9 +98,10 @@ Public Class frmPreviewFeesCollection
 
             If dt.Rows.Count > 0 Then
                 ' One instalment gives its name. More give the first name, " To ", then the last.
-                ' With no instalment rows the else branch runs and dt7.Rows(0) throws, which the
-                ' Load handler reports.
-                If numDetRows = 1 Then
+                ' With no instalment rows the instalment text is left empty.
+                If numDetRows = 0 Then
+                    installment = ""
+                ElseIf numDetRows = 1 Then
                     installment = dt7.Rows(0)("InstallmentName").ToString
                 Else
                     installment = dt7.Rows(0)("InstallmentName").ToString & " To "
