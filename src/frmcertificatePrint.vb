@@ -279,26 +279,34 @@ Public Class frmcertificatePrint
         Dim certificate As String
         Dim criteria As New Hashtable
         '*****************************************************************************************
-        deleteRecords("MembershipCertificate", "MemberId=" & memberId, conMember, Nothing)
+        If conMember.State <> ConnectionState.Open Then conMember.Open()
+        Dim trans As SqlTransaction = conMember.BeginTransaction()
+        Try
+            deleteRecords("MembershipCertificate", "MemberId=" & memberId, conMember, trans)
 
-        criteria.Clear()
-        recId = getNewUnreservedId("CertificateId", "MembershipCertificate", conMember, Nothing)
-        criteria.Add("CertificateId", recId)
-        criteria.Add("MemberId", memberId)
-        ' Prefix and suffix columns are written only when filled. An empty box leaves them out of
-        ' the new row.
-        If txtPrefix.Text <> "" Then
-            criteria.Add("CNoPrefix", strSQL(txtPrefix.Text))
-        End If
-        If txtSuffix.Text <> "" Then
-            criteria.Add("CNoSuffix", strSQL(txtSuffix.Text))
-        End If
-        criteria.Add("CNo", txtMembershipNo.Text)
-        ' The printed number joins the three parts with no separator. For example, prefix "AB",
-        ' number "123" and suffix "X" give "AB123X". An empty prefix or suffix adds nothing.
-        certificate = txtPrefix.Text & txtMembershipNo.Text & txtSuffix.Text
-        criteria.Add("CertificateNo", strSQL(certificate))
-        saveRecords("MembershipCertificate", criteria, "", conMember, Nothing)
+            criteria.Clear()
+            recId = getNewUnreservedId("CertificateId", "MembershipCertificate", conMember, trans)
+            criteria.Add("CertificateId", recId)
+            criteria.Add("MemberId", memberId)
+            ' Prefix and suffix columns are written only when filled. An empty box leaves them out of
+            ' the new row.
+            If txtPrefix.Text <> "" Then
+                criteria.Add("CNoPrefix", strSQL(txtPrefix.Text))
+            End If
+            If txtSuffix.Text <> "" Then
+                criteria.Add("CNoSuffix", strSQL(txtSuffix.Text))
+            End If
+            criteria.Add("CNo", txtMembershipNo.Text)
+            ' The printed number joins the three parts with no separator. For example, prefix "AB",
+            ' number "123" and suffix "X" give "AB123X". An empty prefix or suffix adds nothing.
+            certificate = txtPrefix.Text & txtMembershipNo.Text & txtSuffix.Text
+            criteria.Add("CertificateNo", strSQL(certificate))
+            saveRecords("MembershipCertificate", criteria, "", conMember, trans)
+            trans.Commit()
+        Catch
+            trans.Rollback()
+            Throw
+        End Try
         'save options:
         setFormOptions("MEMBERSHIP-CERTIFICATE-PREFIX", txtPrefix.Text, Me.Name)
         setFormOptions("MEMBERSHIP-CERTIFICATE-SUFIX", txtSuffix.Text, Me.Name)
