@@ -142,8 +142,11 @@ Module mdlDatabase
             End If
             rd.Close()
         Catch ex As Exception
-            rd.Close()
-            cmd.Dispose()
+            If rd IsNot Nothing AndAlso rd.IsClosed = False Then rd.Close()
+            If cmd IsNot Nothing Then cmd.Dispose()
+            ' Entries that Patch adds are read before it first runs, so a missing one gives
+            ' Nothing; a query that could not run is raised again.
+            If rd Is Nothing Then Throw
         End Try
     End Function
 
@@ -181,7 +184,7 @@ Module mdlDatabase
                 Err.Raise(-9999, , varnm & " Not found in Params,Contact Software Vendor ")
             End If
         Catch ex As Exception
-            da.Dispose()
+            If da IsNot Nothing Then da.Dispose()
             cmd.Dispose()
         End Try
     End Function
@@ -208,7 +211,7 @@ Module mdlDatabase
         Catch ex As Exception
             MessageBox.Show(Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            If rd.IsClosed = False Then rd.Close()
+            If rd IsNot Nothing AndAlso rd.IsClosed = False Then rd.Close()
             cmd.Dispose()
         End Try
     End Sub
@@ -235,7 +238,7 @@ Module mdlDatabase
         Catch ex As Exception
             MessageBox.Show(Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            If rd.IsClosed = False Then rd.Close()
+            If rd IsNot Nothing AndAlso rd.IsClosed = False Then rd.Close()
             cmd.Dispose()
         End Try
 
@@ -592,6 +595,7 @@ Module mdlDatabase
                 getFormOptions = defaultValue
             End If
         Catch ex As Exception
+            getFormOptions = defaultValue
             da.Dispose()
             cmd.Dispose()
         End Try
