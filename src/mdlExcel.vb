@@ -102,7 +102,7 @@ Module mdlExcel
     End Sub
 
     Sub xlSave(xlApp As Microsoft.Office.Interop.Excel.Application, xlBook As Microsoft.Office.Interop.Excel.Workbook, xlsheet As Microsoft.Office.Interop.Excel.Worksheet, Optional ByVal toPrint As Boolean = False, Optional ByVal previewCaption As String = "Print Preview", Optional ByVal showPreview As Boolean = True)
-        On Error Resume Next
+        On Error GoTo L0
         ' Any old Temp.xls is removed before the sheet is saved over that name.
         If Dir(prnDir & "Temp.xls") <> "" Then Kill(prnDir & "Temp.xls")
 
