@@ -46,10 +46,13 @@ Module mdlPrint
         Dim wr As StreamWriter
         mFile = prnDir & mFile
         wr = File.CreateText(prnDir & "TEST.BAT")
-        wr.Write(getDosPrintCode(mFile))
-        wr.WriteLine()
-        wr.Write("EXIT")
-        wr.Close()
+        Try
+            wr.Write(getDosPrintCode(mFile))
+            wr.WriteLine()
+            wr.Write("EXIT")
+        Finally
+            wr.Close()
+        End Try
         Shell(prnDir & "TEST.BAT", AppWinStyle.Hide)
     End Sub
     ''' <summary>
@@ -109,7 +112,7 @@ Module mdlPrint
     Public Sub ForwardSkip(ByVal NoofSkipLines As Integer, ByVal wr As System.IO.StreamWriter)
         Dim count As Long
         For count = 1 To NoofSkipLines
-            wr.Write(Chr(&HD))
+            wr.Write(Chr(&HD) & Chr(&HA))
         Next
     End Sub
 End Module
