@@ -15,8 +15,8 @@ Public Class rptAdditionalMemberFees
     Dim flagload As Integer
     Dim dsCustom As New DataSet
     ''' <summary>
-    ''' Holds at most 51 ids (0 to 50). customOKk writes by position, so checking more items than
-    ''' that raises an out-of-range error.
+    ''' Starts with room for 51 ids (0 to 50). customOKk writes by position and enlarges it when
+    ''' the list has more items than that.
     ''' </summary>
     Dim strarray(50) As Integer
     Dim index As Integer
@@ -57,9 +57,12 @@ Public Class rptAdditionalMemberFees
     ''' </summary>
     Public Sub initCombo(Optional ByVal wMsg As String = "")
         Dim lngCV As Long
+        Dim savedFlag As Integer = flagload
 
         ' Preserves the selection across a refill. If the old value is gone, SelectedValue is
-        ' Nothing and the combo falls back to All.
+        ' Nothing and the combo falls back to All. flagload is 0 meanwhile, so the selection
+        ' handlers keep a stored custom list.
+        flagload = 0
         If wMsg = "<FEESCATEGORY>" Or wMsg = "" Then
             lngCV = cmbFeesCategory.SelectedValue
             Call ucbofillAdvanced("FeesCategoryId", "FeesCategory", "FeesCategoryMaster", cmbFeesCategory, conMember, True, True, False, False, "''", "Asc")
@@ -70,6 +73,9 @@ Public Class rptAdditionalMemberFees
         If wMsg = "<Installment>" Or wMsg = "" Then
             lngCV = cboInstallment.SelectedValue
             Call ucbofillinstallment("InstallmentId", "InstallmentName", "Installment", cboInstallment, conMember, True, True, False, False, "SlNo", "Asc")
+            ' Before the first fill nothing is selected yet (0), and no installment has that id.
+            If lngCV <> 0 Then cboInstallment.SelectedValue = lngCV
+            If cboInstallment.SelectedValue = Nothing Then cboInstallment.SelectedValue = -9999L
         End If
 
         If wMsg = "<FEES>" Or wMsg = "" Or wMsg = "<MemberFeesSchedule>" Then
@@ -78,6 +84,7 @@ Public Class rptAdditionalMemberFees
             ddlFees.SelectedValue = lngCV
             If ddlFees.SelectedValue = Nothing Then ddlFees.SelectedValue = -9999L
         End If
+        flagload = savedFlag
     End Sub
 
     Private Sub ucbofillinstallment(ByVal strBoundColumn As String, _
@@ -178,6 +185,7 @@ Public Class rptAdditionalMemberFees
     ''' checked items, and customAdd reads only that many.
     ''' </summary>
     Private Sub customOKk()
+        If lstCustom.Items.Count > strarray.Length Then ReDim strarray(lstCustom.Items.Count - 1)
         Call Array.Clear(strarray, 0, strarray.Length)
         index = 0
         For i = 0 To lstCustom.Items.Count - 1
