@@ -580,7 +580,7 @@ Partial Public Class rptDueListSummary
         Dim streamu As String
 
         UserEmailId = getParams("USER_EMAIL_ID", conMember)
-        streamu = "http://mail.example/mailgeneral.php?To=" & Uri.EscapeDataString(emailId) & "&Subject=Membership" & "&Message=" & Uri.EscapeDataString(message) & "&From=" & UserEmailId & ""
+        streamu = "http://mail.example/mailgeneral.php?To=" & Uri.EscapeDataString(emailId) & "&Subject=Membership" & "&Message=" & Uri.EscapeDataString(message) & "&From=" & Uri.EscapeDataString(UserEmailId) & ""
 
         ' Create a new WebClient instance.
         Dim myWebClient As New System.Net.WebClient
