@@ -319,7 +319,7 @@ Partial Public Class rptDueListSummary
                     ' ticked member lacks one. If no row is ticked at all, both flags stay 0 and
                     ' the send goes ahead.
                     If dgvDueList.Rows(s).Cells(0).Value = True Then
-                        If IsDBNull(dgvDueList.Rows(s).Cells(10).Value) Or String.IsNullOrWhiteSpace(dgvDueList.Rows(s).Cells(10).Value) Then
+                        If IsDBNull(dgvDueList.Rows(s).Cells(10).Value) OrElse String.IsNullOrWhiteSpace(dgvDueList.Rows(s).Cells(10).Value) Then
                             mobBlankFlag = 1
                         Else
                             mobCount = 1
@@ -348,11 +348,14 @@ Partial Public Class rptDueListSummary
                             contentFill()
 
                             If dtSMS.Rows.Count > 0 Then
-                                If dtSMS.Rows(0).Item("MsgLen") > clsSMSPack.smsLmt Then
-                                    uMsgE("Length Of some messages exceeds " & clsSMSPack.smsLmt)
-                                    Me.Cursor = Cursors.Default
-                                    Exit Sub
-                                End If
+                                For m = 0 To dtSMS.Rows.Count - 1
+                                    If dtSMS.Rows(m).Item("MsgLen") > clsSMSPack.smsLmt Then
+                                        w.Close()
+                                        uMsgE("Length Of some messages exceeds " & clsSMSPack.smsLmt)
+                                        Me.Cursor = Cursors.Default
+                                        Exit Sub
+                                    End If
+                                Next
                             End If
 
                             ' totMsgCnt adds up MsgCount, which already includes the multiple
@@ -372,6 +375,12 @@ Partial Public Class rptDueListSummary
                                     sendMsg()
                                 Else
                                     uMsgI("Message Not send.")
+                                    sendSMS = False
+                                    w.Close()
+                                    refreshSMSFormat()
+                                    Me.Cursor = Cursors.Default
+                                    ddlSendSMSFormat.Focus()
+                                    Exit Sub
                                 End If
                             Else
                                 sendMsg()
@@ -405,7 +414,7 @@ Partial Public Class rptDueListSummary
                         If dgvDueList.Rows(s).Cells(0).Value = True Then
                             ' Cells(12) holds the email address. As with SMS, the send stops only
                             ' when none of the ticked members has one.
-                            If IsDBNull(dgvDueList.Rows(s).Cells(12).Value) Or String.IsNullOrWhiteSpace(dgvDueList.Rows(s).Cells(12).Value) Then
+                            If IsDBNull(dgvDueList.Rows(s).Cells(12).Value) OrElse String.IsNullOrWhiteSpace(dgvDueList.Rows(s).Cells(12).Value) Then
                                 emailBlankFlag = 1
                             Else
                                 emailCount = 1
