@@ -251,8 +251,7 @@ Partial Public Class rptDueListSummary
                 membCount = 0
                 If dgvDueList.Item(0, dgvDueList.CurrentRow.Index).Value = True Then
 
-                    ' Unlike the single-click handler, only column 10 is tested here, and errors
-                    ' are dropped without a message.
+                    ' Unlike the single-click handler, only column 10 is tested here.
                     If dgvDueList.Item(10, dgvDueList.CurrentRow.Index).Value <> Nothing AndAlso dgvDueList.Rows.Count > 0 Then
                         For rows As Integer = 0 To dgvDueList.RowCount - 1 Step 1
                             If dgvDueList.Item(0, rows).Value = True And dgvDueList.Item(10, dgvDueList.CurrentRow.Index).Value <> Nothing Then
@@ -266,6 +265,8 @@ Partial Public Class rptDueListSummary
                 End If
             End If
         Catch ex As Exception
+            errorTrap(ex.Message, "Item")
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 End Class
