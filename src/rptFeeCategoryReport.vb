@@ -5,7 +5,7 @@ Public Class rptFeeCategoryReport
     Dim flagload As Integer
     Dim dsCustom As DataSet = New DataSet
     ''' <summary>
-    ''' This holds the ids ticked in the pop-up list, indices 0 to 50. index counts how many were
+    ''' This holds the ids ticked in the pop-up list, from index 0. index counts how many were
     ''' filled.
     ''' </summary>
     Dim strarray(50) As Integer
@@ -144,6 +144,7 @@ Public Class rptFeeCategoryReport
         lstCustom.HeaderStyle = ColumnHeaderStyle.None
     End Sub
     Private Sub customOKk()
+        If lstCustom.Items.Count > strarray.Length Then ReDim strarray(lstCustom.Items.Count - 1)
         Array.Clear(strarray, 0, strarray.Length)
         index = 0
         For i As Integer = 0 To lstCustom.Items.Count - 1
