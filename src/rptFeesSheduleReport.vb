@@ -57,6 +57,9 @@ Public Class rptFeesSheduleReport
     ''' </summary>
     Public Sub initCombo(Optional ByVal wMsg As String = "")
         Dim cmbItemID As Int64
+        ' flagload is 0 during the refills, so the selection handlers keep a stored custom list.
+        Dim savedFlag As Integer = flagload
+        flagload = 0
         If wMsg = "<FEESCATEGORY>" Or wMsg = "" Then
             cmbItemID = Me.cmbFeesCategory.SelectedValue
             ucbofillAdvanced("FeesCategoryId", "FeesCategory", "FeesCategoryMaster", _
@@ -76,6 +79,7 @@ Public Class rptFeesSheduleReport
                 Me.cboInstallment.SelectedValue = -9999L
             End If
         End If
+        flagload = savedFlag
     End Sub
     Private Sub ucbofillinstallment(ByVal strBoundColumn As String, ByVal strlistField As String, _
                            ByVal strTable As String, _
@@ -170,8 +174,8 @@ Public Class rptFeesSheduleReport
         Me.lstCustom.HeaderStyle = ColumnHeaderStyle.None
     End Sub
     Private Sub customOKk()
-        ' strarray holds at most 51 ids (0..50). Ticking more raises an index error, which
-        ' btnCustomOK_Click's handler reports.
+        ' strarray grows to hold one id per list item, so every ticked item fits.
+        If Me.lstCustom.Items.Count > strarray.Length Then ReDim strarray(Me.lstCustom.Items.Count - 1)
         Array.Clear(strarray, 0, strarray.Length)
         index = 0
         For i = 0 To Me.lstCustom.Items.Count - 1
