@@ -160,7 +160,7 @@ Public Class rptFessAddorLess
         Try
             viewReport()
         Catch ex As Exception
-
+            errorTrap(ex.Message, "Item")
         End Try
     End Sub
     Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
