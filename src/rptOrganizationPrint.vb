@@ -104,7 +104,7 @@ Public Class rptOrganizationPrint
                 strMemberTypeList = "MemberType:" & strMemberTypeList
             End If
 
-            strDOJ = frmOrganizationReport.FromDOJ.ToString
+            strDOJ = ""
             If frmOrganizationReport.FromDOJ.ToString <> "" And frmOrganizationReport.ToDOJ.ToString <> "" Then
                 strDOJ = "Joining Date From " & frmOrganizationReport.FromDOJ & " To " & frmOrganizationReport.ToDOJ
             End If
