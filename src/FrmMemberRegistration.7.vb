@@ -175,7 +175,13 @@ Partial Public Class frmMemberRegistration
                 transSave.Rollback()
             End If
 
-            uMsgE("Membership No. Already Exists")
+            ' A Membership No. already held breaks the unique index on SerialNo (2601); any
+            ' other failure reports its own message.
+            If TypeOf ex Is SqlException AndAlso CType(ex, SqlException).Number = 2601 Then
+                uMsgE("Membership No. Already Exists")
+            Else
+                errorTrap(ex.Message, "Item")
+            End If
             txtMembershipNo.Focus()
             Me.Cursor = Cursors.Default
         End Try
