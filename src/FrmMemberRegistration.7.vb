@@ -38,6 +38,7 @@ Partial Public Class frmMemberRegistration
                     ' upper neighbour.
                     lstViewEmail.Items.Insert(index - 1, lstvwItem)
                     lstViewEmail.Items(index - 1).Selected = True
+                    emailIndex = -1
                     ' Column 1 is a 1-based sequence that must follow row order, so it is
                     ' rewritten after every move.
                     For i = 0 To (lstViewEmail.Items.Count - 1)
@@ -82,6 +83,7 @@ Partial Public Class frmMemberRegistration
                     ' removing gives A, C and inserting at 2 gives A, C, B.
                     lstViewEmail.Items.Insert(index + 1, lstvwItem)
                     lstViewEmail.Items(index + 1).Selected = True
+                    emailIndex = -1
                     For i = 0 To (lstViewEmail.Items.Count - 1)
                         lstViewEmail.Items(i).SubItems(1).Text = i + 1
                     Next

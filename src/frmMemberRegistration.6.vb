@@ -365,6 +365,7 @@ Partial Public Class frmMemberRegistration
                 Me.lstviewMobNos.Items(intIndex).Remove()
                 Me.lstviewMobNos.Items.Insert(intIndex - 1, objItem)
                 Me.lstviewMobNos.Items(intIndex - 1).Selected = True
+                Me.mobIndex = -1
                 ' Serials are renumbered from 1 after the move so they follow the display order.
                 For intCounter = 0 To Me.lstviewMobNos.Items.Count - 1
                     Me.lstviewMobNos.Items(intCounter).SubItems(1).Text = intCounter + 1
@@ -400,6 +401,7 @@ Partial Public Class frmMemberRegistration
                     Me.lstviewMobNos.Items(intIndex).Remove()
                     Me.lstviewMobNos.Items.Insert(intIndex + 1, objItem)
                     Me.lstviewMobNos.Items(intIndex + 1).Selected = True
+                    Me.mobIndex = -1
                     For intCounter = 0 To Me.lstviewMobNos.Items.Count - 1
                         Me.lstviewMobNos.Items(intCounter).SubItems(1).Text = intCounter + 1
                     Next
