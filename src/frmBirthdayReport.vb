@@ -235,10 +235,11 @@ Public Class frmBirthdayReport
 #End Region
 #Region "Custom Selection"
     ''' <summary>
-    ''' Collects the ids of ticked items into strarray and leaves their count in index. strarray has
-    ''' 101 slots, so ticking more than 101 items runs past its end.
+    ''' Collects the ids of ticked items into strarray and leaves their count in index. strarray starts
+    ''' with 101 slots and grows to fit the list when it has more items.
     ''' </summary>
     Private Sub customOKk()
+        If lstCustom.Items.Count > strarray.Length Then ReDim strarray(lstCustom.Items.Count - 1)
         Array.Clear(strarray, 0, strarray.Length)
         index = 0
         For sl As Integer = 0 To lstCustom.Items.Count - 1

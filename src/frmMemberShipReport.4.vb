@@ -222,6 +222,7 @@ Partial Public Class frmMemberShipReport
 
     Private Sub customOKk()
         ' Checked ids are packed from slot 0, and index ends as their count.
+        If lstCustom.Items.Count > strarray.Length Then ReDim strarray(lstCustom.Items.Count - 1)
         Array.Clear(strarray, 0, strarray.Length)
         index = 0
         For i As Integer = 0 To lstCustom.Items.Count - 1

@@ -144,6 +144,7 @@ Partial Public Class frmOrganizationReport
 
         ' strarray must have at least as many slots as there are checked items. index ends as the
         ' count of checked items, which customAdd uses.
+        If lstCustom.Items.Count > strarray.Length Then ReDim strarray(lstCustom.Items.Count - 1)
         Array.Clear(strarray, 0, strarray.Length)
         index = 0
         For i = 0 To lstCustom.Items.Count - 1

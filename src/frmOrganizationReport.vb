@@ -47,7 +47,7 @@ Partial Public Class frmOrganizationReport
 
     Dim dsCustom As New DataSet
     ''' <summary>
-    ''' The upper bound is 50, so the array holds 51 integers, indexed 0 to 50.
+    ''' The upper bound starts at 50 (51 integers); customOKk enlarges it for a longer list.
     ''' </summary>
     Dim strarray(50) As Integer
     Dim index As Integer
