@@ -1085,7 +1085,7 @@ Public Class frmBirthdayReport
                 End If
 
                 If ok And dtmembSMS.Rows(slNo).Item("SMS") <> "" Then
-                    If msgSend >= clsSMSPack.smsBal Then
+                    If msgSend + dtmembSMS.Rows(slNo).Item("MsgCount") > clsSMSPack.smsBal Then
                         Exit For
                     End If
                     msgSend = msgSend + dtmembSMS.Rows(slNo).Item("MsgCount")

@@ -547,11 +547,10 @@ Partial Public Class frmFeesCollection
 
                 If MobCheck = True And dtSMS.Rows(k)("SMS") <> "" Then
 
-                    ' The balance is checked before this row's MsgCount is added, so the last
-                    ' message sent can take the total past smsBal: with smsBal 10, msgSend 9 and
-                    ' MsgCount 3, the row is sent and msgSend becomes 12. Once msgSend reaches
-                    ' smsBal, no later rows are sent. msgSend is not reset here.
-                    If msgSend < clsSMSPack.smsBal Then
+                    ' The row is sent only when its MsgCount still fits in smsBal: with smsBal 10,
+                    ' msgSend 9 and MsgCount 3, the row and every later one are not sent. msgSend
+                    ' is not reset here.
+                    If msgSend + dtSMS.Rows(k)("MsgCount") <= clsSMSPack.smsBal Then
                         msgSend = msgSend + dtSMS.Rows(k)("MsgCount")
 
                         If clsSMSPack.sendSMSGeneral(dtSMS.Rows(k)("MobileNo"), dtSMS.Rows(k)("SMS"), "") = True Then

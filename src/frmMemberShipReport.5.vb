@@ -387,12 +387,12 @@ Partial Public Class frmMemberShipReport
                 End If
                 ' Rows with no valid mobile or an empty message are skipped without a log line.
                 If sVal And dtmembSMS.Rows(i)("SMS") <> "" Then
-                    ' The balance is checked before this member's count is added, so a multi-part
-                    ' message can take the total past the balance. For example, balance 10, sent 9
-                    ' and count 3 give 12. The first member that finds the balance used up ends
-                    ' the whole batch, and later members get no log line. The count is added
-                    ' whatever the send result, and msgSend is not reset here.
-                    If msgSend < clsSMSPack.smsBal Then
+                    ' A member is sent to only while this member's count still fits in the
+                    ' balance. For example, balance 10, sent 9 and count 3 send nothing more. The
+                    ' first member that does not fit ends the whole batch, and later members get
+                    ' no log line. The count is added whatever the send result, and msgSend is not
+                    ' reset here.
+                    If msgSend + dtmembSMS.Rows(i)("MsgCount") <= clsSMSPack.smsBal Then
                         msgSend += dtmembSMS.Rows(i)("MsgCount")
                         If clsSMSPack.sendSMSGeneral(dtmembSMS.Rows(i)("MobileNo"), dtmembSMS.Rows(i)("SMS"), "") = True Then
                             sendStatus = "Send"

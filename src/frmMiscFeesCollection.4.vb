@@ -311,11 +311,10 @@ Partial Public Class frmMiscFeesCollection
                 ' Rows with an unusable number or an empty message are skipped and get no log
                 ' line.
                 If validPhone = True And dtSMS.Rows(intR)("SMS") <> "" Then
-                    ' The balance is checked before this row's count is added, so one row can go
-                    ' past it. With a balance of 10 and 9 already counted, a row of 3 is still
-                    ' sent and the total becomes 12. The loop stops at the first row found over
-                    ' the limit.
-                    If msgSend < clsSMSPack.smsBal Then
+                    ' A row is sent only when its count still fits in the balance. With a balance
+                    ' of 10 and 9 already counted, a row of 3 is not sent. The loop stops at the
+                    ' first row that does not fit.
+                    If msgSend + dtSMS.Rows(intR)("MsgCount") <= clsSMSPack.smsBal Then
                         ' The count is added before the send, so a failed send still uses up the
                         ' balance.
                         msgSend = msgSend + dtSMS.Rows(intR)("MsgCount")

@@ -118,10 +118,9 @@ Partial Public Class rptDueListSummary
                 End If
                 ' Rows with an invalid number or an empty message are skipped without a log entry.
                 If status = True And (dtSMS.Rows(i).Item("SMS") <> "") Then
-                    ' The balance is checked before this row's count is added, so the last send
-                    ' can take msgSend past smsBal. For example, with a balance of 10 and 9
-                    ' already sent, a 3-count row still goes and the total becomes 12.
-                    If msgSend < clsSMSPack.smsBal Then
+                    ' A row is sent only when its count still fits in smsBal. For example, with a
+                    ' balance of 10 and 9 already sent, a 3-count row does not go.
+                    If msgSend + dtSMS.Rows(i).Item("MsgCount") <= clsSMSPack.smsBal Then
                         ' The count is added before the send is attempted, so failed sends also
                         ' use up the cap.
                         msgSend += dtSMS.Rows(i).Item("MsgCount")
