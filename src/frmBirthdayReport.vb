@@ -2006,14 +2006,14 @@ Public Class frmBirthdayReport
                     ' member.
                     contentFill()
 
-                    If dtmembSMS.Rows.Count > 0 Then
-                        ' Only the first recipient's MsgLen is compared with smsLmt.
-                        If dtmembSMS.Rows(0).Item("MsgLen") > clsSMSPack.smsLmt Then
+                    For m = 0 To dtmembSMS.Rows.Count - 1
+                        If dtmembSMS.Rows(m).Item("MsgLen") > clsSMSPack.smsLmt Then
+                            w.Close()
                             uMsgE("Length of some messages exceeds " & clsSMSPack.smsLmt)
                             Cursor = Cursors.Default
                             Exit Sub
                         End If
-                    End If
+                    Next
 
                     For sl As Integer = 0 To dtmembSMS.Rows.Count - 1
 

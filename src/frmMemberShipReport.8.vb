@@ -194,13 +194,15 @@ Partial Public Class frmMemberShipReport
                     cntCont = 0
                     totMsgCnt = 0
                     contentFill()
-                    ' Only row 0's MsgLen is compared with smsLmt; if it is over, the send stops
-                    ' before any message goes out.
-                    If dtmembSMS.Rows.Count > 0 AndAlso dtmembSMS.Rows(0)("MsgLen") > Me.clsSMSPack.smsLmt Then
-                        mdlMsgBox.uMsgE("Length of some messages exceeds " & CStr(Me.clsSMSPack.smsLmt))
-                        Me.Cursor = Cursors.Default
-                        Exit Sub
-                    End If
+                    ' Any member's MsgLen over smsLmt stops the send before any message goes out.
+                    For m = 0 To dtmembSMS.Rows.Count - 1
+                        If dtmembSMS.Rows(m)("MsgLen") > Me.clsSMSPack.smsLmt Then
+                            w.Close()
+                            mdlMsgBox.uMsgE("Length of some messages exceeds " & CStr(Me.clsSMSPack.smsLmt))
+                            Me.Cursor = Cursors.Default
+                            Exit Sub
+                        End If
+                    Next
                     ' Adds up the per-member message counts, e.g. rows with MsgCount 1, 2 and 1
                     ' give 4.
                     For i As Integer = 0 To dtmembSMS.Rows.Count - 1

@@ -208,12 +208,13 @@ Partial Public Class frmOrganizationReport
                     cntCont = 0
                     totMsgCnt = 0
                     contentFill()
-                    If dtmembSMS.Rows.Count > 0 Then
-                        If dtmembSMS.Rows(0).Item("MsgLen") > clsSMSPack.smsLmt Then
+                    For m = 0 To dtmembSMS.Rows.Count - 1
+                        If dtmembSMS.Rows(m).Item("MsgLen") > clsSMSPack.smsLmt Then
+                            w.Close()
                             uMsgE("Length of some messages exceeds " & clsSMSPack.smsLmt)
                             Cursor = Cursors.Default : Exit Sub
                         End If
-                    End If
+                    Next
                     For cntr1 As Integer = 0 To dtmembSMS.Rows.Count - 1
                         totMsgCnt += dtmembSMS.Rows(cntr1).Item("MsgCount")
                     Next
