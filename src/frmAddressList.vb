@@ -78,6 +78,9 @@ Public Class frmAddressList
 
     Sub initCombo(Optional ByVal wMsg As String = "")
         Dim Value As Long
+        ' flagload is 0 during the refills, so the selection handlers keep a stored custom list.
+        Dim savedFlag As Integer = flagload
+        flagload = 0
 
         ' An empty wMsg refills all four combos; a tag refills only its own.
         If (wMsg = "<AREA>") Or (wMsg = "") Then
@@ -118,6 +121,7 @@ Public Class frmAddressList
             End If
         End If
 
+        flagload = savedFlag
     End Sub
 
     Private Sub ViewReport()

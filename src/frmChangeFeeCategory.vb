@@ -58,6 +58,9 @@ Public Class frmChangeFeeCategory
 
     Private Sub initCombo(Optional ByVal wMsg As String = "")
         Dim wCnt As Long 'Variable 
+        ' flagload is 0 during the refills, so the selection handlers keep a stored custom list.
+        Dim savedFlag As Integer = flagload
+        flagload = 0
         If wMsg = "<MEMBERTYPE>" Or wMsg = "" Then
             'Combo MemberType
             wCnt = cmbMemberType.SelectedValue
@@ -82,6 +85,7 @@ Public Class frmChangeFeeCategory
             cmbChangeFeeCategory.SelectedValue = wCnt
         End If
 
+        flagload = savedFlag
     End Sub
 
     Private Sub showSelectCustom(ByVal cbo As ComboBox)

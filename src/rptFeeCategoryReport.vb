@@ -42,6 +42,9 @@ Public Class rptFeeCategoryReport
     End Sub
     Public Sub initCombo(Optional ByVal wMsg As String = "")
         Dim prevID As Long
+        ' flagload is 0 during the refills, so the selection handlers keep a stored custom list.
+        Dim savedFlag As Integer = flagload
+        flagload = 0
         ' wMsg picks one combo to refill, and an empty wMsg refills both. The old selection is put
         ' back after the refill.
         If wMsg = "<MEMBERTYPE>" Or wMsg = "" Then
@@ -58,6 +61,7 @@ Public Class rptFeeCategoryReport
             If cmbFeesCategory.SelectedValue = Nothing Then cmbFeesCategory.SelectedValue = -9999L
         End If
 
+        flagload = savedFlag
     End Sub
     Private Sub viewReport()
         Dim stSql As String
