@@ -100,7 +100,7 @@ Public Class clsSMSPack
                 If Not IsNothing(setuserName) And Not IsNothing(setPwd) Then
                     Dim gSMSBal As String
                     If setProviderId = gEnumProviderId.LM1 Then
-                        gSMSBal = "http://www.businesssms.co.in/sms.aspx?ID=" & setuserName & "&pwd=" & setPwd
+                        gSMSBal = "http://www.businesssms.co.in/sms.aspx?ID=" & Uri.EscapeDataString(setuserName) & "&pwd=" & Uri.EscapeDataString(setPwd)
                         If gSMSBal <> "" Then
                             Dim client As New WebClient
                             Dim response As String = client.DownloadString(gSMSBal)
@@ -111,7 +111,7 @@ Public Class clsSMSPack
                             End If
                         End If
                     ElseIf setProviderId = gEnumProviderId.LM3 Then
-                        gSMSBal = "http://www.full2ads.com/app/miscapi/" & setPwd & "/getBalance/true/"
+                        gSMSBal = "http://www.full2ads.com/app/miscapi/" & Uri.EscapeDataString(setPwd) & "/getBalance/true/"
                         If gSMSBal <> "" Then
                             Dim client As New WebClient
                             Dim response As String = client.DownloadString(gSMSBal)
@@ -120,7 +120,7 @@ Public Class clsSMSPack
                             End If
                         End If
                     ElseIf setProviderId = gEnumProviderId.LM4 Then
-                        gSMSBal = "http://alerts.textservice.example/api/v4/?method=account.credits&api_key=" & setPwd
+                        gSMSBal = "http://alerts.textservice.example/api/v4/?method=account.credits&api_key=" & Uri.EscapeDataString(setPwd)
                         If gSMSBal <> "" Then
                             Dim client As New WebClient
                             Dim response As String = client.DownloadString(gSMSBal)
@@ -129,7 +129,7 @@ Public Class clsSMSPack
                             End If
                         End If
                     ElseIf setProviderId = gEnumProviderId.LM5 Then
-                        gSMSBal = "http://lm5.textservice.example/api/api.php?ver=1&mode=1&action=get_balance&route=2&login_name=" & setuserName & "&api_password=" & setPwd
+                        gSMSBal = "http://lm5.textservice.example/api/api.php?ver=1&mode=1&action=get_balance&route=2&login_name=" & Uri.EscapeDataString(setuserName) & "&api_password=" & Uri.EscapeDataString(setPwd)
                         If gSMSBal <> "" Then
                             Dim client As New WebClient
                             Dim response As String = client.DownloadString(gSMSBal)
@@ -228,7 +228,7 @@ Public Class clsSMSPack
     End Function
     Public Function sendMOBSMS(ByVal strPhoneNos As String, ByVal strMsg As String) As Boolean
         strMsg = replaceSpecialCharater(strMsg)
-        Dim gsmURL As String = "http://user.smsgateway.example/api/v1/sms/single.json?token=" & Trim(setPwd) & "&msisdn=" & strPhoneNos _
+        Dim gsmURL As String = "http://user.smsgateway.example/api/v1/sms/single.json?token=" & Uri.EscapeDataString(Trim(setPwd)) & "&msisdn=" & strPhoneNos _
         & "&text=" & strMsg & "&sender_id=" & setSenderId & "&route=TRANS"
         Dim client As New WebClient()
         Dim result As String = client.DownloadString(gsmURL)
@@ -237,7 +237,7 @@ Public Class clsSMSPack
 
     Public Function sendLM1SMS(ByVal strPhoneNos As String, ByVal strMsg As String) As Boolean
         strMsg = replaceSpecialCharater(strMsg)
-        Dim gsmURL As String = "http://www.businesssms.co.in/sms.aspx?ID=" & setuserName & "&Pwd=" & setPwd _
+        Dim gsmURL As String = "http://www.businesssms.co.in/sms.aspx?ID=" & Uri.EscapeDataString(setuserName) & "&Pwd=" & Uri.EscapeDataString(setPwd) _
             & "&PhNo=" & strPhoneNos & "&Text=" & strMsg
         Dim client As New WebClient()
         Dim result As String = client.DownloadString(gsmURL)
@@ -246,8 +246,8 @@ Public Class clsSMSPack
 
     Public Function sendLM3SMS(ByVal strPhoneNos As String, ByVal strMsg As String) As Boolean
         strMsg = replaceSpecialCharater(strMsg)
-        Dim gsmURL As String = "http://www.full2ads.com/app/smsapi/index.php?key=" & Trim(setPwd) & "&campaign=0" _
-        & "&routeid=" & Trim(setuserName) & "&type=text&contacts=" & strPhoneNos & "&senderid=" & setSenderId _
+        Dim gsmURL As String = "http://www.full2ads.com/app/smsapi/index.php?key=" & Uri.EscapeDataString(Trim(setPwd)) & "&campaign=0" _
+        & "&routeid=" & Uri.EscapeDataString(Trim(setuserName)) & "&type=text&contacts=" & strPhoneNos & "&senderid=" & setSenderId _
         & "&msg=" & strMsg
         Dim client As New WebClient()
         Dim result As String = client.DownloadString(gsmURL)
@@ -255,7 +255,7 @@ Public Class clsSMSPack
     End Function
     Public Function sendLM4SMS(ByVal strPhoneNos As String, ByVal strMsg As String) As Boolean
         strMsg = replaceSpecialCharater(strMsg)
-        Dim gsmURL As String = "http://alerts.textservice.example/api/v4/?method=sms&api_key=" & Trim(setPwd) _
+        Dim gsmURL As String = "http://alerts.textservice.example/api/v4/?method=sms&api_key=" & Uri.EscapeDataString(Trim(setPwd)) _
             & "&to=" & strPhoneNos & "&sender=" & setSenderId & "&message=" & strMsg
         Dim client As New WebClient()
         Dim result As String = client.DownloadString(gsmURL)
@@ -265,7 +265,7 @@ Public Class clsSMSPack
     Public Function sendLM5SMS(ByVal strPhoneNos As String, ByVal strMsg As String) As Boolean
         strMsg = replaceSpecialCharater(strMsg)
         Dim gsmURL As String = "http://lm5.textservice.example/api/api.php?ver=1&mode=1&action=push_sms&type=1&route=2" _
-            & "&login_name=" & setuserName & "&api_password=" & Trim(setPwd) & "&message=" & strMsg _
+            & "&login_name=" & Uri.EscapeDataString(setuserName) & "&api_password=" & Uri.EscapeDataString(Trim(setPwd)) & "&message=" & strMsg _
             & "&number=" & strPhoneNos & "&sender=" & setSenderId
         Dim client As New WebClient()
         Dim result As String = client.DownloadString(gsmURL)
