@@ -52,8 +52,8 @@ Partial Public Class frmFeesCollection
         Dim msgToSend, result As String
         Dim strUserEmail As String = getParams("USER_EMAIL_ID", conMember, Nothing)
 
-        ' Only the message text is escaped, so spaces or & in it stay within one query value.
-        msgToSend = "http://mail.example/mailgeneral.php?To=" & emailId & "&Subject=Membership&Message=" & Uri.EscapeDataString(message) & "&From=" & strUserEmail
+        ' Every value is escaped, so spaces, + or & in it stay within one query value.
+        msgToSend = "http://mail.example/mailgeneral.php?To=" & Uri.EscapeDataString(emailId) & "&Subject=Membership&Message=" & Uri.EscapeDataString(message) & "&From=" & Uri.EscapeDataString(strUserEmail)
         Dim WebClientObj As New System.Net.WebClient
         ' DownloadString throws on a network or HTTP error. That exception is not caught in this
         ' function.
