@@ -245,6 +245,7 @@ Public Class CollectionsTests
                Pick(s.Member1)
                fc.btnEdit.PerformClick()
                Type(fc.dgvFeesCollection, 6, 1, "600")
+               Assert.Equal("500.00", CStr(fc.dgvFeesCollection(6, 1).Value))
                Type(fc.dgvFeesCollection, 6, 1, "450")
                Enter(fc, fc.txtAmountPaid, "450")
                fc.btnSave.PerformClick()

@@ -87,6 +87,7 @@ Public Class MembersTests
                email(r, "asha@mb.example", False)
                email(r, "asha@mb", True)
                email(r, "asha2@mb.example", True)
+               email(r, "asha2@mb", True)
                email(r, "old@mb.example", False)
                selectRow(r.lstViewEmail, 2)
                Raise(r.lstViewEmail, "OnKeyDown", New KeyEventArgs(Keys.Delete))
@@ -94,7 +95,7 @@ Public Class MembersTests
                r.btnEmailUp.PerformClick()
                r.btnSave.PerformClick()
                Assert.Equal({"Mobile number must contain 10 digits", "Mobile Number already added", "Are you sure you want to Delete 9800000004?",
-                             "Invalid Email-ID", "Are you sure you want to Delete old@mb.example?"}, Ui.Messages)
+                             "Invalid Email-ID", "Invalid Email-ID", "Are you sure you want to Delete old@mb.example?"}, Ui.Messages)
                Dim id = Sql("SELECT MemberId FROM Member WHERE MemberName='MB ASHA'")
                Assert.Equal(serial & "|" & serial & "|" & area & "|F|05/Mar/1980|MB RAVI|" & relation & "|I|1",
                             Rows("SELECT SerialNo, MembershipNo, AreaId, Gender, REPLACE(CONVERT(VARCHAR(11),DOB,106),' ','/'), NomineeName, NomRelationshipId, TypeOfMember, FeesCategoryId FROM Member WHERE MemberId=@p0", id))
@@ -245,6 +246,9 @@ Public Class MembersTests
                    contact("mb sec ", False)
                    contact("MB TREASURER", True)
                    o.txtEmailId.Text = "club@mb.example"
+                   o.txtContEmail.Text = "contact@mb"
+                   o.btnSave.PerformClick()
+                   o.txtContEmail.Text = ""
                    o.btnAddEmail.PerformClick()
                    o.btnSave.PerformClick()
                    Dim id = Sql("SELECT MemberId FROM Member WHERE MemberName='MB CLUB'")
@@ -262,7 +266,7 @@ Public Class MembersTests
                    Pick("MB CLUB")
                    o.btnEdit.PerformClick()
                    o.btnDelete.PerformClick()
-                   Assert.Equal({"Select Designation", "mb sec Already Exists", "Are you sure you want to Delete MB CLUB?"}, Ui.Messages)
+                   Assert.Equal({"Select Designation", "mb sec Already Exists", "Invalid Contact Email-ID", "Are you sure you want to Delete MB CLUB?"}, Ui.Messages)
                    Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM Member WHERE MemberId=@p0", id) + Sql("SELECT COUNT(*) FROM MemberContacts WHERE MemberId=@p0", id)))
                Finally
                    setParams("TYPE_OF_MEMBERS", kind, conMember, Nothing)
@@ -339,6 +343,13 @@ Public Class MembersTests
                c.btnNext.PerformClick()
                Assert.True(shown().B > 200)
                c.btnPrevious.PerformClick()
+               Assert.True(shown().R > 200)
+               browse(1, blue)
+               c.btnRefresh.PerformClick()
+               Pick("MB SCHOLAR")
+               c.btnEdit.PerformClick()
+               c.ddlCertificate.SelectedValue = degree
+               c.ddlPageNo.SelectedIndex = 0
                Assert.True(shown().R > 200)
                c.btnDelete.PerformClick()
                Assert.Equal({"Select Name", "Select Certificate", "Are you sure you want to Delete all certificate details of member ' MB SCHOLAR '?"}, Ui.Messages)
