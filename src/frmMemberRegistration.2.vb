@@ -348,6 +348,8 @@ Partial Public Class frmMemberRegistration
                 ' not counted as a clash.
                 strSQL = "SELECT 1 FROM Member WHERE SerialNo=@SerialNo AND MemberId<>@MemberId"
             End If
+        Else
+            Return False
         End If
         cmd = New SqlClient.SqlCommand(strSQL, conMember)
         cmd.Parameters.AddWithValue("@SerialNo", txtMembershipNo.Text)
