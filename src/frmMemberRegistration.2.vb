@@ -338,7 +338,7 @@ Partial Public Class frmMemberRegistration
         isValidSave = True
     End Function
 
-    Private Function isNotExistSerialNo() As Boolean
+    Private Function isSerialNoExists() As Boolean
         Dim strSQL As String
         If txtMembershipNo.Text <> Nothing Then
             If editMode = False Then
@@ -359,9 +359,9 @@ Partial Public Class frmMemberRegistration
         ' ExecuteScalar returns Nothing when no row matches, and that is not equal to 1. So this
         ' is True only when the serial number is already taken by another member.
         If cmd.ExecuteScalar = 1 Then
-            isNotExistSerialNo = True
+            isSerialNoExists = True
         Else
-            isNotExistSerialNo = False
+            isSerialNoExists = False
         End If
     End Function
 

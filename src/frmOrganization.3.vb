@@ -9,7 +9,7 @@ Partial Public Class frmOrganization
 #End Region
 #Region "Validation"
 
-    Private Function isNotExistSerialNo() As Boolean
+    Private Function isSerialNoExists() As Boolean
         Dim strSQL As String
 
         If txtMembershipNo.Text <> Nothing Then
@@ -30,9 +30,9 @@ Partial Public Class frmOrganization
         ' The result is True only when some member already holds this SerialNo; when no row
         ' matches, ExecuteScalar returns no value and the result is False.
         If cmd.ExecuteScalar = 1 Then
-            isNotExistSerialNo = True
+            isSerialNoExists = True
         Else
-            isNotExistSerialNo = False
+            isSerialNoExists = False
         End If
 
     End Function
