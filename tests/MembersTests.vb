@@ -315,6 +315,12 @@ Public Class MembersTests
                                 c.btnBrowse.PerformClick()
                             End Sub
                Dim shown = Function() CType(c.pbCertificate.Image, Drawing.Bitmap).GetPixel(8, 8)
+               Dim reopenDegree = Sub()
+                                      Pick("MB SCHOLAR")
+                                      c.btnEdit.PerformClick()
+                                      c.ddlCertificate.SelectedValue = degree
+                                      c.ddlPageNo.SelectedIndex = 0
+                                  End Sub
                c.btnBrowse.PerformClick()
                Pick("MB SCHOLAR")
                c.btnPopupName.PerformClick()
@@ -329,27 +335,18 @@ Public Class MembersTests
                c.btnSave.PerformClick()
                Assert.Equal(degree & "|2|1;" & degree & "|2|2;" & diploma & "|1|1", Rows("SELECT CertificateId, TotalPageNo, PageNo FROM MemberCertificate INNER JOIN MemberCertificateDet ON MemberCertificate.MemberCertificateId=MemberCertificateDet.MemberCertificateId WHERE MemberId=@p0 ORDER BY CertificateId, PageNo", member))
                Assert.Equal({degree & ".1.jpg", degree & ".2.jpg", diploma & ".1.jpg"}, Directory.GetFiles(folder).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
-               Pick("MB SCHOLAR")
-               c.btnEdit.PerformClick()
-               c.ddlCertificate.SelectedValue = degree
-               c.ddlPageNo.SelectedIndex = 0
+               reopenDegree()
                Assert.True(shown().R > 200)
                browse(2, blue)
                c.btnSave.PerformClick()
-               Pick("MB SCHOLAR")
-               c.btnEdit.PerformClick()
-               c.ddlCertificate.SelectedValue = degree
-               c.ddlPageNo.SelectedIndex = 0
+               reopenDegree()
                c.btnNext.PerformClick()
                Assert.True(shown().B > 200)
                c.btnPrevious.PerformClick()
                Assert.True(shown().R > 200)
                browse(1, blue)
                c.btnRefresh.PerformClick()
-               Pick("MB SCHOLAR")
-               c.btnEdit.PerformClick()
-               c.ddlCertificate.SelectedValue = degree
-               c.ddlPageNo.SelectedIndex = 0
+               reopenDegree()
                Assert.True(shown().R > 200)
                c.btnDelete.PerformClick()
                Assert.Equal({"Select Name", "Select Certificate", "Are you sure you want to Delete all certificate details of member ' MB SCHOLAR '?"}, Ui.Messages)
