@@ -375,30 +375,28 @@ Partial Public Class rptDueListSummary
                                 Else
                                     uMsgI("Message Not send.")
                                     sendSMS = False
-                                    w.Close()
-                                    refreshSMSFormat()
-                                    Me.Cursor = Cursors.Default
-                                    ddlSendSMSFormat.Focus()
-                                    Exit Sub
                                 End If
                             Else
                                 sendMsg()
                             End If
 
                             ' The counter and the flag are reset so the next send starts with a
-                            ' fresh cap. sendMsg does nothing outside this path.
+                            ' fresh cap. sendMsg does nothing outside this path. A declined send
+                            ' has already cleared the flag and gets no result message.
                             msgSend = 0
-                            sendSMS = False
                             w.Close()
 
                             refreshSMSFormat()
                             Me.Cursor = Cursors.Default
                             ddlSendSMSFormat.Focus()
-                            If mobFlag = True Then
-                                uMsgE("Some messages are Not delivered due To Invalid Mobile No.")
-                            Else
-                                uMsgE("SMS Sent Successfully")
+                            If sendSMS Then
+                                If mobFlag = True Then
+                                    uMsgE("Some messages are Not delivered due To Invalid Mobile No.")
+                                Else
+                                    uMsgE("SMS Sent Successfully")
+                                End If
                             End If
+                            sendSMS = False
                         End If
                     End If
                 End If
