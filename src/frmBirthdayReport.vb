@@ -1121,7 +1121,7 @@ Public Class frmBirthdayReport
     End Sub
     ''' <summary>
     ''' Builds and sends one member at a time. Missing or invalid addresses set mailFlag and are
-    ''' neither sent nor logged.
+    ''' neither sent nor logged; a send the mail service refuses sets it too.
     ''' </summary>
     Private Sub contentFillEmail()
         Dim sendstatus As String
@@ -1146,6 +1146,7 @@ Public Class frmBirthdayReport
                     sendstatus = "Send"
                 Else
                     sendstatus = "Not Send"
+                    mailFlag = True
                 End If
                 setTextTOFileEmail(w, dtmembSMS.Rows(cnt).Item("Email"), dtmembSMS.Rows(cnt).Item("Name"), sendstatus, dtmembSMS.Rows(cnt).Item("SMS"))
             End If

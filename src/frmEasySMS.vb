@@ -348,6 +348,7 @@ Public Class frmEasySMS
 
 
                     sendSMS = True
+                    msgSend = 0
                     w = OpenLogFile()
 
                     Dim strFile As String = "Send Date and Time       MobileNo    Status         Message"

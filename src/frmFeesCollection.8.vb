@@ -69,7 +69,8 @@ Partial Public Class frmFeesCollection
 
     Private Sub contentFillEmail()
         Dim msgStatus As String
-        If SendMsgToMail(dtSMS.Rows(0).Item("EmailId"), txtSMSPreview.Text) = True Then
+        mailSent = SendMsgToMail(dtSMS.Rows(0).Item("EmailId"), txtSMSPreview.Text)
+        If mailSent = True Then
             msgStatus = "Send"
         Else
             msgStatus = "Not Send"

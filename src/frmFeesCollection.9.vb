@@ -526,7 +526,11 @@ Partial Public Class frmFeesCollection
                     LogWriteHeading(logHead, w)
                     contentFillEmail()
                     w.Close()
-                    uMsgE("Email Sent Successfully")
+                    If mailSent Then
+                        uMsgE("Email Sent Successfully")
+                    Else
+                        uMsgE("Email Not Sent")
+                    End If
                 End If
             End If
         Catch ex As Exception

@@ -147,6 +147,7 @@ Partial Public Class frmFeesCollection
     ''' Dim at class level gives Private access, the same as the fields around it.
     ''' </summary>
     Dim includeCode As String = ""
+    Private mailSent As Boolean
     Private defBankId As Integer 'Default Bank Id
     Private htmlStr As String
 

@@ -447,6 +447,7 @@ Partial Public Class frmMemberShipReport
                     status = "Send"
                 Else
                     status = "Not Send"
+                    mailFlag = True
                 End If
                 setTextTOFileEmail(w, dtmembSMS.Rows(i)("Email"), dtmembSMS.Rows(i)("Name"), status, dtmembSMS.Rows(i)("SMS"))
             End If

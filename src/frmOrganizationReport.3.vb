@@ -113,7 +113,7 @@ Partial Public Class frmOrganizationReport
             End If
 
             ' Members with a missing or invalid email are skipped and not logged. They only set
-            ' mailFlag, which selects the closing warning.
+            ' mailFlag, which selects the closing warning, as a refused send does.
             If Not mailValid Then mailFlag = True
 
             If mailValid Then
@@ -121,6 +121,7 @@ Partial Public Class frmOrganizationReport
                     sendStatus = "Send"
                 Else
                     sendStatus = "Not Send"
+                    mailFlag = True
                 End If
                 setTextTOFileEmail(w, CStr(dtmembSMS.Rows(memCntr).Item("Email")), CStr(dtmembSMS.Rows(memCntr).Item("Name")), sendStatus, CStr(dtmembSMS.Rows(memCntr).Item("SMS")))
             End If

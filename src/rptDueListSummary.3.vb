@@ -609,8 +609,8 @@ Partial Public Class rptDueListSummary
                 validEmail = False
             End If
             If validEmail = False Then
-                ' The flag records that at least one member had no valid address. It is never
-                ' reset here. Rows without a valid address are not logged.
+                ' The flag records that at least one member had no valid address or was refused.
+                ' It is never reset here. Rows without a valid address are not logged.
                 mailFlag = True
             End If
             If validEmail = True Then
@@ -621,6 +621,7 @@ Partial Public Class rptDueListSummary
                     strsmsstatus = "Send"
                 Else
                     strsmsstatus = "Not Send"
+                    mailFlag = True
                 End If
                 ' This writes through the field w, so the log file must already be open.
                 setTextTOFileEmail(w, dtSMS.Rows(i)("EmailId"), dtSMS.Rows(i)("MemberName"), strsmsstatus, dtSMS.Rows(i)("SMS"))

@@ -257,10 +257,17 @@ Public Class SmsTests
                   f.txtMsg.Text = New String("b"c, 400)
                   f.btnSend.PerformClick()
                   Assert.Equal(4, Ui.Messages.Count)
+                  ' The next send counts from nothing: its one segment fits the 1 credit left.
+                  f.txtMobileNo.Text = "9876543210"
+                  f.txtMsg.Focus()
+                  f.txtMsg.Text = "c"
+                  f.btnSend.PerformClick()
+                  Assert.Equal(4, Ui.Messages.Count)
               End Sub, DialogResult.OK, DialogResult.No, DialogResult.OK, DialogResult.Yes)
         Dim sent = Outbox("st-limit")
-        Assert.Equal(33, sent.Count)
-        Assert.Contains("Segments: 3" & vbLf & "Credits used: 3" & vbLf & "Balance after: 1", sent.Last())
+        Assert.Equal(34, sent.Count)
+        Assert.Contains("Segments: 3" & vbLf & "Credits used: 3" & vbLf & "Balance after: 1", sent(32))
+        Assert.Contains("Balance after: 0", sent.Last())
     End Sub
 
     <Fact>
@@ -333,21 +340,37 @@ Public Class SmsTests
     <Fact>
     Public Sub FeesCollectionSendsTheBillToItsMemberInAFormatMadeThere()
         Session.Start()
-        Gated(Sub()
-                  Account("st-fc")
-                  Dim s = NewSetup("st fc")
-                  Mobile(s.Id1, "9876511111")
-                  Dim fc = Collection(s.Member1)
-                  Tick(fc, s.Term1)
-                  fc.btnSave.PerformClick()
-                  SmsLogin()
-                  fc.btnSMS.PerformClick()
-                  BlockFormat(fc, "st fc format", {"Text 1", "Content", "Name", "Amount"}, "Received", "with thanks")
-                  Assert.Equal(" Received with thanks {MemberName}  {BillAmount} ", Sql("SELECT CustomContent FROM CustomFormat WHERE FormatName='st fc format' AND FormName='Fees Collection'"))
-                  fc.btnSend.PerformClick()
-                  NextSecond()
-                  Assert.Equal({"Transaction Saved", "SMS Sent Successfully"}, Ui.Messages)
-              End Sub)
+        Try
+            Gated(Sub()
+                      Account("st-fc")
+                      Dim s = NewSetup("st fc")
+                      Mobile(s.Id1, "9876511111")
+                      Sql("INSERT INTO MemberEmail(MemberId,SlNo,EmailId,PrefredId) VALUES(@p0,1,'st-fc@nowhere.invalid','Y')", s.Id1)
+                      Dim fc = Collection(s.Member1)
+                      Tick(fc, s.Term1)
+                      fc.btnSave.PerformClick()
+                      SmsLogin()
+                      fc.btnSMS.PerformClick()
+                      BlockFormat(fc, "st fc format", {"Text 1", "Content", "Name", "Amount"}, "Received", "with thanks")
+                      Assert.Equal(" Received with thanks {MemberName}  {BillAmount} ", Sql("SELECT CustomContent FROM CustomFormat WHERE FormatName='st fc format' AND FormName='Fees Collection'"))
+                      fc.btnSend.PerformClick()
+                      NextSecond()
+                      Assert.Equal({"Transaction Saved", "SMS Sent Successfully"}, Ui.Messages)
+                      ' Mail that the mail service refuses is not reported as sent.
+                      setParams("USER_EMAIL_ID", "st-office@example.org", conMember, Nothing)
+                      setParams("EMAIL_VALIDATION_CODE", "ABC123", conMember, Nothing)
+                      fc.ActiveControl = fc.ddlSendSMSFormat
+                      fc.ddlSendSMSFormat.SelectedIndex = fc.ddlSendSMSFormat.FindStringExact("st fc format")
+                      fc.rbtEmail.Checked = True
+                      fc.btnSend.PerformClick()
+                      Assert.Equal("Email Not Sent", Ui.Messages.Last())
+                  End Sub)
+        Finally
+            Ui.Run(Sub()
+                       setParams("USER_EMAIL_ID", "", conMember, Nothing)
+                       setParams("EMAIL_VALIDATION_CODE", "", conMember, Nothing)
+                   End Sub)
+        End Try
         Assert.Equal({"919876511111|Received with thanks  st fc Member 1 600.00"}, Sent("st-fc"))
     End Sub
 
@@ -445,23 +468,38 @@ Public Class SmsTests
         Dim area = AddRow("AreaMaster", "AreaId,Area", "st Birthday Area")
         Members(area, ",DOB", {"ST BDAY A", "9876544441", #5/17/1980#}, {"ST BDAY B", "9876544442", #5/17/1990#}, {"ST BDAY C", "9876544443", #5/17/1991#}, {"ST BDAY D", "9876544444", #5/18/1990#})
         AddRow("CustomFormat", "FormatId,FormatName,CustomContent", "st birthday", "Happy birthday {Name}")
-        Gated(Sub()
-                  Account("st-bday")
-                  ' Setup: the account spends 98 of its 100 credits elsewhere.
-                  Dim pack As New clsSMSPack
-                  pack.activeProvider()
-                  pack.sendSMSGeneral(String.Join(",", Enumerable.Repeat("9876500000", 98)), "elsewhere")
-                  Dim report = Screen(Of frmBirthdayReport)(Forms.MainMenu.mnuBirthdayReport)
-                  report.dtpBirthday.Value = #5/17/2000#
-                  report.cboArea.SelectedValue = CLng(area)
-                  report.btnView.PerformClick()
-                  TickRows(report.dgvMember)
-                  SmsLogin()
-                  report.btnSMS.PerformClick()
-                  report.cmbFormat.SelectedIndex = report.cmbFormat.FindStringExact("st birthday")
-                  report.btnSend.PerformClick()
-                  Assert.Equal("Your SMS balance is 2.You are attempting to send 3 messages.Do you want to send 2 SMS ?", Ui.Messages.Single())
-              End Sub, DialogResult.Yes)
+        Sql("INSERT INTO MemberEmail(MemberId,SlNo,EmailId,PrefredId) SELECT MemberId,1,'st-bday@nowhere.invalid','Y' FROM Member WHERE AreaId=@p0", area)
+        Try
+            Gated(Sub()
+                      Account("st-bday")
+                      ' Setup: the account spends 98 of its 100 credits elsewhere.
+                      Dim pack As New clsSMSPack
+                      pack.activeProvider()
+                      pack.sendSMSGeneral(String.Join(",", Enumerable.Repeat("9876500000", 98)), "elsewhere")
+                      Dim report = Screen(Of frmBirthdayReport)(Forms.MainMenu.mnuBirthdayReport)
+                      report.dtpBirthday.Value = #5/17/2000#
+                      report.cboArea.SelectedValue = CLng(area)
+                      report.btnView.PerformClick()
+                      TickRows(report.dgvMember)
+                      SmsLogin()
+                      report.btnSMS.PerformClick()
+                      report.cmbFormat.SelectedIndex = report.cmbFormat.FindStringExact("st birthday")
+                      report.btnSend.PerformClick()
+                      Assert.Equal("Your SMS balance is 2.You are attempting to send 3 messages.Do you want to send 2 SMS ?", Ui.Messages.Single())
+                      ' Mail that the mail service refuses is not reported as sent.
+                      setParams("USER_EMAIL_ID", "st-office@example.org", conMember, Nothing)
+                      setParams("EMAIL_VALIDATION_CODE", "ABC123", conMember, Nothing)
+                      report.cmbFormat.SelectedIndex = report.cmbFormat.FindStringExact("st birthday")
+                      report.rbtEmail.Checked = True
+                      report.btnSend.PerformClick()
+                      Assert.Equal("Some messages are not delivered due to invalid Email Id", Ui.Messages.Last())
+                  End Sub, DialogResult.Yes)
+        Finally
+            Ui.Run(Sub()
+                       setParams("USER_EMAIL_ID", "", conMember, Nothing)
+                       setParams("EMAIL_VALIDATION_CODE", "", conMember, Nothing)
+                   End Sub)
+        End Try
         Assert.Equal({"919876544441|Happy birthday ST BDAY A", "919876544442|Happy birthday ST BDAY B"}, Sent("st-bday").Skip(1))
     End Sub
 

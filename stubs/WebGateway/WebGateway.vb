@@ -197,7 +197,8 @@ Module WebGateway
     End Function
 
     Private Function SendMail(ByVal host As String, ByVal toAddr As String, ByVal from As String, ByVal subject As String, ByVal message As String) As String
-        If Not toAddr.Contains("@") Then Return "Message could not be sent: invalid recipient"
+        ' No mail reaches the reserved .invalid domain (RFC 2606): such a recipient is refused.
+        If Not toAddr.Contains("@") OrElse toAddr.EndsWith(".invalid", StringComparison.OrdinalIgnoreCase) Then Return "Message could not be sent: invalid recipient"
         SyncLock gate
             WriteOutbox("MAIL", "Kind: MAIL" & vbLf & "Host: " & host & vbLf & "To: " & toAddr & vbLf & "From: " & from & vbLf &
                 "Subject: " & subject & vbLf, message)
