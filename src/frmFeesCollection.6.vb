@@ -176,8 +176,8 @@ Partial Public Class frmFeesCollection
         Dim m As SqlDataReader = cmdRole.ExecuteReader
         If m.Read Then
             getUserName = m.GetValue(0)
-            m.Close()
         End If
+        m.Close()
     End Function
     ''' <summary>
     ''' This reads through conReg and returns Nothing when no bank matches.
@@ -188,8 +188,8 @@ Partial Public Class frmFeesCollection
         Dim m As SqlDataReader = cmdRole.ExecuteReader
         If m.Read Then
             getCBankName = m.GetValue(0)
-            m.Close()
         End If
+        m.Close()
     End Function
     Private Sub cancelChequeMode(ByVal sqlTran As SqlTransaction)
         Dim ChequeMode As Hashtable = New Hashtable

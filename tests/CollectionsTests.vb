@@ -300,6 +300,16 @@ Public Class CollectionsTests
                Assert.Equal("0|0", Rows("SELECT (SELECT COUNT(*) FROM FeesCollection WHERE MemberId=@p0), (SELECT COUNT(*) FROM Jrnl WHERE JoID=@p1)", s.Id1, joId))
                Assert.Equal("NULL|0.00", Balances(s.Deposit))
                Assert.Equal({"Transaction Saved", "Are you sure you want to Delete Bill No. " & no & "?"}, Ui.Messages)
+               ' A receipt whose maker is no longer a user is archived with no name, and the screen
+               ' reads the registry again after it.
+               fc = Collection(s.Member2)
+               Tick(fc, s.Term2)
+               Mode(fc, fc.rdbUPI)
+               fc.btnSave.PerformClick()
+               Sql("UPDATE FeesCollection SET CreateUserId=999 WHERE MemberId=@p0", s.Id2)
+               fc.btnDelete.PerformClick()
+               Assert.Equal("cD Member 2|", Rows("SELECT MemberName, CreateUserName FROM FeesCollectionDelete WHERE MemberName='cD Member 2'"))
+               Assert.Equal(4, Ui.Messages.Count)
            End Sub, DialogResult.Yes)
     End Sub
 
