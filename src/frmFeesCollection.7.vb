@@ -215,7 +215,7 @@ Partial Public Class frmFeesCollection
         Else
 
             If getParams("TYPE_OF_MEMBERS", conMember, Nothing) = "I" Then
-                dtMemberInfo = getDataTable("SELECT MembershipNo,MemberName, Member.MemberId,MobNo AS MobileNo,CountryCode,EmailId FROM Member " &
+                dtMemberInfo = getDataTable("SELECT MembershipNo,MemberName, Member.MemberId,ISNULL(CountryCode,'')+MobNo AS MobileNo,CountryCode,EmailId FROM Member " &
                                 " LEFT JOIN MemberMob ON Member.MemberId=MemberMob.MemberId AND PrefredMob='Y'" &
                                 " LEFT JOIN MemberEmail ON Member.MemberId =MemberEmail.MemberId AND PrefredId ='Y' WHERE Member.MemberId=" & memberId, conMember, Nothing)
                 If dtMemberInfo.Rows.Count > 0 Then
