@@ -351,24 +351,24 @@ Public Class frmMemberFeesShedule
     ''' <summary>
     ''' Removes every MemberFeesAdditional row for the member, not just one grid row.
     ''' </summary>
-    Private Sub delete()
-        Call deleteRecords("MemberFeesAdditional", "MemberId=" & memberId, conMember)
+    Private Sub delete(Optional ByVal sqlTran As SqlClient.SqlTransaction = Nothing)
+        Call deleteRecords("MemberFeesAdditional", "MemberId=" & memberId, conMember, sqlTran)
     End Sub
 
     ''' <summary>
     ''' The grid is the member's whole list. The stored rows are deleted first, then each filled row
-    ''' is inserted again.
+    ''' is inserted again, all in the caller's transaction.
     ''' </summary>
-    Private Sub save()
+    Private Sub save(ByVal sqlTran As SqlClient.SqlTransaction)
         Dim ht As New Hashtable
-        delete()
+        delete(sqlTran)
         For i = 0 To rowCount() - 1
             ht.Clear()
             ht.Add("MemberId", memberId)
             ht.Add("InstallmentId", dgvFeesAmount(cxInstId, i).Value)
             ht.Add("FeesId", dgvFeesAmount(cxFeesId, i).Value)
             ht.Add("Amount", dgvFeesAmount(cxAmount, i).Value)
-            Call saveRecords("MemberFeesAdditional", ht, "", conMember)
+            Call saveRecords("MemberFeesAdditional", ht, "", conMember, sqlTran)
         Next
 
     End Sub
@@ -383,14 +383,21 @@ Public Class frmMemberFeesShedule
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles btnSave.Click
+        Dim trn As SqlClient.SqlTransaction
+        Dim IsTrnOpen As Boolean
         Try
             If isSavable() Then
-                Call save()
+                trn = conMember.BeginTransaction
+                IsTrnOpen = True
+                Call save(trn)
+                trn.Commit()
+                IsTrnOpen = False
 
                 Call refreshFrm()
                 My.Forms.MainMenu.notify("<MemberFeesSchedule>")
             End If
         Catch ex As Exception
+            If IsTrnOpen Then trn.Rollback()
             Call errorTrap(ex.Message, "Item")
         End Try
     End Sub

@@ -199,11 +199,20 @@ Public Class FeeSetupTests
                form.btnAdd.PerformClick()
                form.btnSave.PerformClick()
                Assert.Equal(175D, CDec(Sql(saved, member, installment, fee)))
+               ' A pasted amount that the database refuses leaves the stored schedule as it was.
+               Pick("fs Additional Member")
+               form.btnEdit.PerformClick()
+               DoubleClickRow(form.dgvFeesAmount, 1, fee)
+               form.txtAmount.Text = "180abc"
+               form.btnAdd.PerformClick()
+               form.btnSave.PerformClick()
+               Assert.Equal(175D, CDec(Sql(saved, member, installment, fee)))
                Pick("fs Additional Member")
                form.btnEdit.PerformClick()
                form.btnDelete.PerformClick()
                Assert.Null(Sql(saved, member, installment, fee))
-               Assert.Equal({"Select Installment", "Enter Amount", "Are you sure you want to Delete all fees scheduled to fs Additional Member?"}, Ui.Messages)
+               Assert.Equal({"Select Installment", "Enter Amount", "Incorrect syntax", "Are you sure you want to Delete all fees scheduled to fs Additional Member?"},
+                            Ui.Messages.Select(Function(m) If(m.StartsWith("Incorrect syntax"), "Incorrect syntax", m)))
            End Sub, DialogResult.Yes)
     End Sub
 
