@@ -77,19 +77,19 @@ Module mdlPrint
     Public Function la(ByVal text As String, ByVal fieldWidth As Long, Optional ByVal TrailerSpace As Long = 1) As String
         la = PADRR(text, fieldWidth, " ") & Space(TrailerSpace)
     End Function
-    Public Function ra(ByVal text As VariantType, ByVal fieldWidth As Long, Optional ByVal TrailerSpace As Long = 1) As String
+    Public Function ra(ByVal text As Object, ByVal fieldWidth As Long, Optional ByVal TrailerSpace As Long = 1) As String
         ra = PADLL(text, fieldWidth, " ") & Space(TrailerSpace)
     End Function
-    Public Function ca(ByVal text As VariantType, ByVal fieldWidth As Long, Optional ByVal TrailerSpace As Long = 1) As String
+    Public Function ca(ByVal text As Object, ByVal fieldWidth As Long, Optional ByVal TrailerSpace As Long = 1) As String
         ca = PadCC(text, fieldWidth, " ") & Space(TrailerSpace)
     End Function
-    Public Function lav(ByVal text As VariantType, ByVal fieldWidth As Long, Optional ByVal TrailerSpace As Long = 1) As String
+    Public Function lav(ByVal text As Object, ByVal fieldWidth As Long, Optional ByVal TrailerSpace As Long = 1) As String
         lav = PADRR(Val(text), fieldWidth, " ") & Space(TrailerSpace)
     End Function
-    Public Function rav(ByVal text As VariantType, ByVal fieldWidth As Long, Optional ByVal TrailerSpace As Long = 1) As String
+    Public Function rav(ByVal text As Object, ByVal fieldWidth As Long, Optional ByVal TrailerSpace As Long = 1) As String
         rav = PADLL(Val(text), fieldWidth, " ") & Space(TrailerSpace)
     End Function
-    Public Function cav(ByVal text As VariantType, ByVal fieldWidth As Long, Optional ByVal TrailerSpace As Long = 1) As String
+    Public Function cav(ByVal text As Object, ByVal fieldWidth As Long, Optional ByVal TrailerSpace As Long = 1) As String
         cav = PadCC(Val(text), fieldWidth, " ") & Space(TrailerSpace)
     End Function
     ''' <summary>
