@@ -179,10 +179,10 @@ Partial Public Class frmMemberRegistration
                 ' works while the current culture prints the date with the four-digit year in that
                 ' position.
                 Dim year As String = dob.Substring(7, 4)
-                ' Age is the difference of calendar years only, with the birthday ignored. A birth
-                ' year 34 below the current year shows 34 even if the birthday has not yet come
-                ' this year.
+                ' Age is the difference of calendar years, less one while this year's birthday is
+                ' still to come.
                 Dim yeart As String = Val(nowYear) - Val(year)
+                If Me.dtpDOB.Value.Date.AddYears(Val(yeart)) > Now.Date Then yeart = yeart - 1
 
                 ' A zero or negative difference (birth year this year or in the future) leaves the
                 ' age blank.

@@ -142,11 +142,16 @@ Public Class MembersTests
                    r.btnDelete.PerformClick()
                    r.txtName.Text = "MB EDIT ME"
                    mobile(r, "9800000011", True)
+                   ' Thirty years ago tomorrow: the birthday is still to come, so the age is 29.
+                   r.dtpDOB.Checked = True
+                   r.ActiveControl = r.dtpDOB
+                   r.dtpDOB.Value = Today.AddDays(1).AddYears(-30)
+                   Assert.Equal("29", r.txtAge.Text)
                    r.btnSave.PerformClick()
                    Dim id = Sql("SELECT MemberId FROM Member WHERE MemberName='MB EDIT ME'")
                    Pick("MB EDIT ME")
                    r.btnEdit.PerformClick()
-                   Assert.Equal("MB EDIT ME", r.txtName.Text)
+                   Assert.Equal("MB EDIT ME|29", r.txtName.Text & "|" & r.txtAge.Text)
                    Assert.Equal("9800000011", r.lstviewMobNos.Items(0).SubItems(3).Text)
                    r.txtName.Text = "MB EDITED"
                    r.btnSave.PerformClick()
