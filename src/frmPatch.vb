@@ -223,7 +223,9 @@ AbortImport:
                 If createNewTable("SMSProvideMaster", sqlText, con) Then
                     If Err.Number <> 0 Then Call setErrorOut(Err.Number)
                     ' Seed rows go in only when SMSProvideMaster is new. These are ids 1 and 2;
-                    ' later versions add ids 3, 4 and 9.
+                    ' later versions add ids 3, 4 and 9. Each database gets a fresh Hashtable, as the
+                    ' one before leaves its id 2 keys in it.
+                    fldValues = New Hashtable
                     fldValues.Add("SMSProviderId", 1)
                     fldValues.Add("SMSProvider", strSQL("Business SMS"))
                     fldValues.Add("SMSProviderShort", strSQL("LM1"))

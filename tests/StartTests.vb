@@ -24,6 +24,35 @@ Public Class StartTests
                    Assert.Equal("", Forms.frmPatch.RtbMessage.Text)
                    Forms.frmPatch.Close()
                End Sub)
+        ' Two more years' databases, made from the base script, are patched in one run with the first.
+        Dim root = IO.Path.Combine(Application.StartupPath, "..", "..", "..", "..")
+        Dim script = IO.Path.Combine(IO.Path.GetTempPath(), "year.sql")
+        Dim years = {"MEMBERSHIP2027", "MEMBERSHIP2028"}
+        For Each db In years
+            IO.File.WriteAllText(script, "DROP DATABASE IF EXISTS " & db & vbLf & "GO" & vbLf &
+                                 IO.File.ReadAllText(IO.Path.Combine(root, "src", "Database", "02-year.sql")).Replace("MEMBERSHIP2026", db))
+            Diagnostics.Process.Start("dotnet", IO.Path.Combine(root, "stubs", "SqlServer", "bin", "Release", "net10.0", "SqlServer.dll") & " --script " & script).WaitForExit()
+        Next
+        Ui.Run(Sub()
+                   Dim cmd As New SqlClient.SqlCommand("INSERT INTO FinancialYear(FinancialYearId, FinancialYear, DatabaseName) VALUES(2, '2027-2028', 'MEMBERSHIP2027'), (3, '2028-2029', 'MEMBERSHIP2028')", conReg)
+                   cmd.ExecuteNonQuery()
+                   Try
+                       Forms.MainMenu.mnuPatch.PerformClick()
+                       Forms.frmPatch.btnPatch.PerformClick()
+                       Assert.Equal("Patch execution completed Successfully|", Ui.Messages.Single() & "|" & Forms.frmPatch.RtbMessage.Text)
+                       Forms.frmPatch.Close()
+                       For Each db In years
+                           Using con As New SqlClient.SqlConnection(conMember.ConnectionString.Replace("MEMBERSHIP2026", db))
+                               con.Open()
+                               Dim providers = getDataTable("SELECT SMSProviderId FROM SMSProvideMaster ORDER BY 1", con, Nothing)
+                               Assert.Equal(db & ":1,2,3,4", db & ":" & String.Join(",", providers.Rows.Cast(Of DataRow).Select(Function(r) r(0))))
+                           End Using
+                       Next
+                   Finally
+                       cmd.CommandText = "DELETE FROM FinancialYear WHERE FinancialYearId > 1"
+                       cmd.ExecuteNonQuery()
+                   End Try
+               End Sub)
     End Sub
 
     <Fact>
