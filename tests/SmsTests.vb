@@ -31,6 +31,12 @@ Friend Module Sms
         Return Outbox(account).Select(Function(m) m.Split(CChar(vbLf))(5).Substring(9) & "|" & m.Substring(m.IndexOf("Text:") + 6)).ToList()
     End Function
 
+    ''' <summary>The sender address and code that Settings stores once the address is validated; "" clears them.</summary>
+    Sub MailSender(ByVal address As String, ByVal code As String)
+        setParams("USER_EMAIL_ID", address, conMember, Nothing)
+        setParams("EMAIL_VALIDATION_CODE", code, conMember, Nothing)
+    End Sub
+
     ''' <summary>Answers the SMS login the screens ask before sending with the seeded password.</summary>
     Sub SmsLogin()
         OnDialog(Of frmSMSUserLoginvb)(Sub(f)
@@ -330,10 +336,7 @@ Public Class SmsTests
                       Assert.Equal(code, getParams("EMAIL_VALIDATION_CODE", conMember, Nothing))
                   End Sub)
         Finally
-            Ui.Run(Sub()
-                       setParams("USER_EMAIL_ID", "", conMember, Nothing)
-                       setParams("EMAIL_VALIDATION_CODE", "", conMember, Nothing)
-                   End Sub)
+            Ui.Run(Sub() MailSender("", ""))
         End Try
     End Sub
 
@@ -357,8 +360,7 @@ Public Class SmsTests
                       NextSecond()
                       Assert.Equal({"Transaction Saved", "SMS Sent Successfully"}, Ui.Messages)
                       ' Mail that the mail service refuses is not reported as sent.
-                      setParams("USER_EMAIL_ID", "st-office@example.org", conMember, Nothing)
-                      setParams("EMAIL_VALIDATION_CODE", "ABC123", conMember, Nothing)
+                      MailSender("st-office@example.org", "ABC123")
                       fc.ActiveControl = fc.ddlSendSMSFormat
                       fc.ddlSendSMSFormat.SelectedIndex = fc.ddlSendSMSFormat.FindStringExact("st fc format")
                       fc.rbtEmail.Checked = True
@@ -366,10 +368,7 @@ Public Class SmsTests
                       Assert.Equal("Email Not Sent", Ui.Messages.Last())
                   End Sub)
         Finally
-            Ui.Run(Sub()
-                       setParams("USER_EMAIL_ID", "", conMember, Nothing)
-                       setParams("EMAIL_VALIDATION_CODE", "", conMember, Nothing)
-                   End Sub)
+            Ui.Run(Sub() MailSender("", ""))
         End Try
         Assert.Equal({"919876511111|Received with thanks  st fc Member 1 600.00"}, Sent("st-fc"))
     End Sub
@@ -422,16 +421,12 @@ Public Class SmsTests
                       report.cmbFormat.SelectedIndex = report.cmbFormat.FindStringExact("st meeting")
                       report.rbtEmail.Checked = True
                       report.btnSend.PerformClick()
-                      setParams("USER_EMAIL_ID", "st-office@example.org", conMember, Nothing)
-                      setParams("EMAIL_VALIDATION_CODE", "ABC123", conMember, Nothing)
+                      MailSender("st-office@example.org", "ABC123")
                       report.btnSend.PerformClick()
                       Assert.Equal({"Validation of Email Id not done", "Some messages are not delivered due to invalid Email Id"}, Ui.Messages)
                   End Sub)
         Finally
-            Ui.Run(Sub()
-                       setParams("USER_EMAIL_ID", "", conMember, Nothing)
-                       setParams("EMAIL_VALIDATION_CODE", "", conMember, Nothing)
-                   End Sub)
+            Ui.Run(Sub() MailSender("", ""))
         End Try
         Assert.Equal({"919876510001|Dear ST MEMBER A, meeting at 5", "919876510002|Dear ST MEMBER B, meeting at 5"}, Sent("st-member"))
         Dim mail = Outbox("st-a@example.org").Single()
@@ -487,18 +482,14 @@ Public Class SmsTests
                       report.btnSend.PerformClick()
                       Assert.Equal("Your SMS balance is 2.You are attempting to send 3 messages.Do you want to send 2 SMS ?", Ui.Messages.Single())
                       ' Mail that the mail service refuses is not reported as sent.
-                      setParams("USER_EMAIL_ID", "st-office@example.org", conMember, Nothing)
-                      setParams("EMAIL_VALIDATION_CODE", "ABC123", conMember, Nothing)
+                      MailSender("st-office@example.org", "ABC123")
                       report.cmbFormat.SelectedIndex = report.cmbFormat.FindStringExact("st birthday")
                       report.rbtEmail.Checked = True
                       report.btnSend.PerformClick()
                       Assert.Equal("Some messages are not delivered due to invalid Email Id", Ui.Messages.Last())
                   End Sub, DialogResult.Yes)
         Finally
-            Ui.Run(Sub()
-                       setParams("USER_EMAIL_ID", "", conMember, Nothing)
-                       setParams("EMAIL_VALIDATION_CODE", "", conMember, Nothing)
-                   End Sub)
+            Ui.Run(Sub() MailSender("", ""))
         End Try
         Assert.Equal({"919876544441|Happy birthday ST BDAY A", "919876544442|Happy birthday ST BDAY B"}, Sent("st-bday").Skip(1))
     End Sub
