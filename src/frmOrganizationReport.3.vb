@@ -21,8 +21,8 @@ Partial Public Class frmOrganizationReport
                 Next
                 frmSMSUserLoginvb.ShowDialog()
                 frmSMSUserLoginvb.BringToFront()
-                dgvMember.Enabled = False
                 If frmSMSUserLoginvb.pwdValid = 1 Then
+                    dgvMember.Enabled = False
                     tbSendSms.Visible = True
                     tbSendSms.BringToFront()
                     rtxtSMS.Clear()

@@ -448,6 +448,10 @@ Public Class SmsTests
                   report.cboArea.SelectedValue = CLng(area)
                   report.btnView.PerformClick()
                   TickRows(report.dgvMember)
+                  ' A cancelled login leaves the grid in use.
+                  OnDialog(Of frmSMSUserLoginvb)(Sub(d) d.btnCancel.PerformClick())
+                  report.btnSMS.PerformClick()
+                  Assert.True(report.dgvMember.Enabled)
                   SmsLogin()
                   report.btnSMS.PerformClick()
                   report.cmbFormat.SelectedIndex = report.cmbFormat.FindStringExact("st org meeting")
