@@ -520,10 +520,8 @@ AbortDeleteRelation:
             If Err.Number = 0 Then
                 ModifyFielldType = True
             Else
-                ' Clearing Err here hides the ALTER failure from the caller's Err check, so the
-                ' False result is the only sign of it.
+                ' Err is left set, so the caller's Err check reports the ALTER failure.
                 ModifyFielldType = False
-                Err.Clear()
             End If
         End If
     End Function

@@ -48,6 +48,15 @@ Public Class StartTests
                                Assert.Equal(db & ":1,2,3,4", db & ":" & String.Join(",", providers.Rows.Cast(Of DataRow).Select(Function(r) r(0))))
                            End Using
                        Next
+                       ' A column change that the data does not fit (a member with no name) is reported.
+                       Using con As New SqlClient.SqlConnection(conMember.ConnectionString.Replace("MEMBERSHIP2026", years(1)))
+                           con.Open()
+                           Call New SqlClient.SqlCommand("ALTER TABLE Member ALTER COLUMN MemberName varchar(100) NULL; INSERT INTO Member(MemberId,FeesCategoryId) VALUES(1,1)", con).ExecuteNonQuery()
+                       End Using
+                       Forms.MainMenu.mnuPatch.PerformClick()
+                       Forms.frmPatch.btnPatch.PerformClick()
+                       Assert.Equal("Some Problems in Patch execution", Ui.Messages.Last())
+                       Forms.frmPatch.Close()
                    Finally
                        cmd.CommandText = "DELETE FROM FinancialYear WHERE FinancialYearId > 1"
                        cmd.ExecuteNonQuery()
